@@ -1,0 +1,91 @@
+Imports System.Drawing.Drawing2D
+''' <summary>
+''' Placeholder for user input, drawn as a rotated outline without text.
+''' </summary>
+Public Class InputTextClass
+    Inherits GeneralShapeClass
+    Sub New()
+        Name = "Input Text"
+        Value = "Input"
+        ' Alpha 150 keeps the outline semi-transparent over the label.
+        Border = New Pen(Color.FromArgb(150, 0, 0, 0), 2.0F) 'schwarz
+        Background.Gradient.StartColor = Color.Black
+        Background.Gradient.EndColor = Color.Black
+    End Sub
+    Public Function Clone() As InputTextClass
+        Dim TempUPCText As New InputTextClass
+        CopyTo(TempUPCText)
+        Return TempUPCText
+    End Function
+    ''' <summary>
+    ''' Border, Font and Fill are shared with the copy by reference. Background is not copied.
+    ''' </summary>
+    Public Sub CopyTo(ByRef TempObject As InputTextClass)
+        TempObject.Angle = Angle
+        TempObject.Border = Border
+        TempObject.Fill = Fill
+        TempObject.FillAngle = FillAngle
+        TempObject.Name = Name
+        TempObject.Position = Position
+        TempObject.Radius = Radius
+        TempObject.Size = Size
+        TempObject.Value = Value
+        TempObject.Font = Font
+        TempObject.Alignment = Alignment
+    End Sub
+    ''' <summary>
+    ''' The box is built in zoomed coordinates; the transform undoes the zoom, rotates about
+    ''' Position and reapplies the zoom. Example: Position.X 100, Size.Width 40 and scale 1.5 give X
+    ''' 120 and width 60.
+    ''' </summary>
+    Public Sub DrawRectangle(ByRef g As Graphics, Optional ByVal TempScaleX As Single = 1.0F, Optional ByVal TempScaleY As Single = 1.0F)
+        Dim TempTransformMatrix As GraphicsState = g.Save
+        Dim TempTextSize As SizeF = g.MeasureString(Value, Font)
+        Dim TempWidth As Single = TempTextSize.Width
+        Dim TempHeight As Single = TempTextSize.Height
+        Dim TempStringFormat As New StringFormat()
+        TempStringFormat.Alignment = StringAlignment.Near
+        TempStringFormat.LineAlignment = StringAlignment.Center
+        Dim TempPosition As Rectangle = New Rectangle((Position.X - Size.Width / 2.0) * TempScaleX, (Position.Y - Size.Height / 2.0) * TempScaleY, Size.Width * TempScaleX, Size.Height * TempScaleY)
+        Dim TempInnerState As GraphicsState = g.Save
+        g.ScaleTransform(1.0F / TempScaleX, 1.0F / TempScaleY, MatrixOrder.Append)
+        g.TranslateTransform(-Position.X, -Position.Y, MatrixOrder.Append)
+        g.RotateTransform(Angle, MatrixOrder.Append)
+        g.TranslateTransform(Position.X, Position.Y, MatrixOrder.Append)
+        g.ScaleTransform(TempScaleX, TempScaleY, MatrixOrder.Append)
+        g.DrawRectangle(Border, TempPosition)
+        ' Restores the first saved state, which also discards the inner one.
+        g.Restore(TempTransformMatrix)
+    End Sub
+    ''' <summary>
+    ''' Returns the centre of the unrotated box. The transforms only affect g and are undone before
+    ''' returning, so the point is neither rotated nor zoomed.
+    ''' </summary>
+    Public Function DrawFocus(ByRef g As Graphics, Optional ByVal TempScaleX As Single = 1.0F, Optional ByVal TempScaleY As Single = 1.0F) As Point
+        Dim DrawFocusReturnValue As Point = Nothing
+        Dim LineWidthRadius As Single = Radius + Border.Width / 2
+        Dim TempPositionPen As New Rectangle(Position.X - LineWidthRadius, Position.Y - LineWidthRadius, 2 * LineWidthRadius, 2 * LineWidthRadius)
+        Dim TempPosition As Rectangle = New Rectangle(Position.X - Radius, Position.Y - Radius, 2 * Radius, 2 * Radius)
+        Dim TempTransformMatrix As GraphicsState = g.Save
+        Dim TempTextSize As SizeF = g.MeasureString(Value, New Font("Arial", 20))
+        Dim TempWidth As Single = TempTextSize.Width
+        Dim TempHeight As Single = TempTextSize.Height
+        Dim TempStringFormat As New StringFormat()
+
+        TempStringFormat.Alignment = Me.Alignment
+        TempStringFormat.LineAlignment = StringAlignment.Center
+
+        ' Rectangle takes integers, so odd sizes round and the centre can sit one pixel off
+        ' Position.
+        TempPosition = New Rectangle(Position.X - Size.Width / 2.0, Position.Y - Size.Height / 2.0, Size.Width, Size.Height)
+        Dim TempInnerState As GraphicsState = g.Save
+        g.ScaleTransform(1.0F / TempScaleX, 1.0F / TempScaleY, MatrixOrder.Append)
+        g.TranslateTransform(-Position.X, -Position.Y, MatrixOrder.Append)
+        g.RotateTransform(Angle, MatrixOrder.Append)
+        g.TranslateTransform(Position.X, Position.Y, MatrixOrder.Append)
+        g.ScaleTransform(TempScaleX, TempScaleY, MatrixOrder.Append)
+        DrawFocusReturnValue = New Point(TempPosition.X + TempPosition.Width / 2, TempPosition.Y + TempPosition.Height / 2)
+        g.Restore(TempTransformMatrix)
+        Return DrawFocusReturnValue
+    End Function
+End Class

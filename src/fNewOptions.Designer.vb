@@ -1,0 +1,143 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class fNewOptions
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
+        Me.OK_Button = New System.Windows.Forms.Button()
+        Me.Cancel_Button = New System.Windows.Forms.Button()
+        Me.chNewLabels = New System.Windows.Forms.CheckBox()
+        Me.chNewPages = New System.Windows.Forms.CheckBox()
+        Me.chNewDocument = New System.Windows.Forms.CheckBox()
+        Me.chEraseTextures = New System.Windows.Forms.CheckBox()
+        Me.TableLayoutPanel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'TableLayoutPanel1
+        '
+        Me.TableLayoutPanel1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.TableLayoutPanel1.ColumnCount = 2
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel1.Controls.Add(Me.OK_Button, 0, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.Cancel_Button, 1, 0)
+        Me.TableLayoutPanel1.Location = New System.Drawing.Point(38, 132)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        Me.TableLayoutPanel1.RowCount = 1
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(146, 29)
+        Me.TableLayoutPanel1.TabIndex = 0
+        '
+        'OK_Button
+        '
+        Me.OK_Button.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.OK_Button.Location = New System.Drawing.Point(3, 3)
+        Me.OK_Button.Name = "OK_Button"
+        Me.OK_Button.Size = New System.Drawing.Size(67, 23)
+        Me.OK_Button.TabIndex = 0
+        Me.OK_Button.Text = "OK"
+        '
+        'Cancel_Button
+        '
+        Me.Cancel_Button.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.Cancel_Button.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Cancel_Button.Location = New System.Drawing.Point(76, 3)
+        Me.Cancel_Button.Name = "Cancel_Button"
+        Me.Cancel_Button.Size = New System.Drawing.Size(67, 23)
+        Me.Cancel_Button.TabIndex = 1
+        Me.Cancel_Button.Text = "Cancel"
+        '
+        'chNewLabels
+        '
+        Me.chNewLabels.AutoSize = True
+        Me.chNewLabels.Location = New System.Drawing.Point(12, 35)
+        Me.chNewLabels.Name = "chNewLabels"
+        Me.chNewLabels.Size = New System.Drawing.Size(126, 17)
+        Me.chNewLabels.TabIndex = 1
+        Me.chNewLabels.Text = "Erase label templates"
+        Me.chNewLabels.UseVisualStyleBackColor = True
+        '
+        'chNewPages
+        '
+        Me.chNewPages.AutoSize = True
+        Me.chNewPages.Location = New System.Drawing.Point(12, 80)
+        Me.chNewPages.Name = "chNewPages"
+        Me.chNewPages.Size = New System.Drawing.Size(128, 17)
+        Me.chNewPages.TabIndex = 2
+        Me.chNewPages.Text = "Erase page templates"
+        Me.chNewPages.UseVisualStyleBackColor = True
+        '
+        'chNewDocument
+        '
+        Me.chNewDocument.AutoSize = True
+        Me.chNewDocument.Checked = True
+        Me.chNewDocument.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.chNewDocument.Location = New System.Drawing.Point(12, 12)
+        Me.chNewDocument.Name = "chNewDocument"
+        Me.chNewDocument.Size = New System.Drawing.Size(103, 17)
+        Me.chNewDocument.TabIndex = 3
+        Me.chNewDocument.Text = "Erase document"
+        Me.chNewDocument.UseVisualStyleBackColor = True
+        '
+        'chEraseTextures
+        '
+        Me.chEraseTextures.AutoSize = True
+        Me.chEraseTextures.Location = New System.Drawing.Point(12, 58)
+        Me.chEraseTextures.Name = "chEraseTextures"
+        Me.chEraseTextures.Size = New System.Drawing.Size(136, 17)
+        Me.chEraseTextures.TabIndex = 4
+        Me.chEraseTextures.Text = "Erase texture templates"
+        Me.chEraseTextures.UseVisualStyleBackColor = True
+        '
+        'fNewOptions
+        '
+        Me.AcceptButton = Me.OK_Button
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.CancelButton = Me.Cancel_Button
+        Me.ClientSize = New System.Drawing.Size(196, 173)
+        Me.Controls.Add(Me.chEraseTextures)
+        Me.Controls.Add(Me.chNewDocument)
+        Me.Controls.Add(Me.chNewPages)
+        Me.Controls.Add(Me.chNewLabels)
+        Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "fNewOptions"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "New"
+        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents OK_Button As System.Windows.Forms.Button
+    Friend WithEvents Cancel_Button As System.Windows.Forms.Button
+    Friend WithEvents chNewLabels As System.Windows.Forms.CheckBox
+    Friend WithEvents chNewPages As System.Windows.Forms.CheckBox
+    Friend WithEvents chNewDocument As System.Windows.Forms.CheckBox
+    Friend WithEvents chEraseTextures As System.Windows.Forms.CheckBox
+
+End Class
