@@ -5,15 +5,17 @@ Public Class GeneralShapeClass
     Implements IDisposable
     Public Name As String
     Public Value As String
-    Public Font As Font
+    ' Every shape gets a font, a border pen, a background and a size it can be seen at; the text
+    ' shapes set their own border in their constructors.
+    Public Font As New Font("Arial", 20)
     Public Alignment As StringAlignment
     Public UPCTextObject As UPCTextClass
-    Public Background As BackgroundClass 'Gradient
+    Public Background As New BackgroundClass 'Gradient
     Public Position As Point
-    Public Size As Size
+    Public Size As New Size(100, 60)
     Public Radius As Single ' für die Ecken
     Public Angle As Single
-    Public Border As Pen
+    Public Border As New Pen(Color.Black, 1.0F)
     Public FillAngle As Single
     Public Fill As Brush
     Public LastRenderedPosition As Point 'nicht speichern, für die Anzeige der Koordinaten beim Verschieben
@@ -55,6 +57,59 @@ Public Class GeneralShapeClass
         TempList.Add(FillAngle.ToString)
         TempList.Add("[EndShape]")
     End Sub
+    ''' <summary>
+    ''' Reads back what SaveToList writes, from the line after "[StartShape]", and returns the index
+    ''' of the "[EndShape]" line itself, like the other loaders. The font is made at "[EndFont]" and
+    ''' the border pen at "[BorderColor]", from the values read before them.
+    ''' </summary>
+    Public Function LoadFromList(ByRef TempList As List(Of String), ByVal TempStartIdx As Integer) As Integer
+        Dim TempLine As String = ""
+        Dim TempStr() As String
+        Dim TempFontName As String = ""
+        Dim TempFontSize As Single = 0
+        Dim TempBorderWidth As Single = 0
+        Dim TempIdx As Integer = TempStartIdx
+        Do
+            TempLine = TempList(TempIdx)
+            TempIdx += 1
+            Select Case TempLine
+                Case "[Name]"
+                    Name = TempList(TempIdx)
+                Case "[Position]"
+                    TempStr = TempList(TempIdx).Split(","c)
+                    Position = New Point(TempStr(0), TempStr(1))
+                Case "[Size]"
+                    TempStr = TempList(TempIdx).Split(","c)
+                    Size = New Size(TempStr(0), TempStr(1))
+                Case "[FontName]"
+                    TempFontName = TempList(TempIdx)
+                Case "[FontSize]"
+                    TempFontSize = Val(TempList(TempIdx))
+                Case "[FontAlignment]"
+                    Alignment = [Enum].Parse(GetType(StringAlignment), TempList(TempIdx))
+                Case "[EndFont]"
+                    Font = New Font(TempFontName, TempFontSize)
+                Case "[Value]"
+                    Value = TempList(TempIdx)
+                Case "[BorderWidth]"
+                    TempBorderWidth = Val(TempList(TempIdx))
+                Case "[BorderColor]"
+                    TempStr = TempList(TempIdx).Split(","c)
+                    Border = New Pen(Color.FromArgb(TempStr(0), TempStr(1), TempStr(2), TempStr(3)), TempBorderWidth)
+                Case "[Radius]"
+                    Radius = Val(TempList(TempIdx))
+                Case "[Angle]"
+                    Angle = Val(TempList(TempIdx))
+                Case "[StartBackground]"
+                    Background = New BackgroundClass
+                    TempIdx = Background.LoadFromList(TempList, TempIdx)
+                Case "[FillAngle]"
+                    FillAngle = Val(TempList(TempIdx))
+            End Select
+            TempLine = TempList(TempIdx)
+        Loop Until TempLine = "[EndShape]"
+        Return TempIdx
+    End Function
     ''' <summary>
     ''' Distance from the shape's Position to the given point.
     ''' </summary>

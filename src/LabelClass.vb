@@ -24,6 +24,27 @@ Public Class LabelClass
     Public DrawObjectCenter
     Private disposedValue As Boolean
 
+    ''' <summary>
+    ''' A new label is visible and as large as the editor picture at zoom 1, 400 x 220. Its
+    ''' selection handles are small circles keyed and named by the command each one stands for.
+    ''' </summary>
+    Public Sub New()
+        Background = New BackgroundClass
+        Shapes = New Collection
+        InputTexts = New List(Of InputTextClass)
+        SelectedObjectShapes = New Collection
+        OriginalWidth = 400
+        OriginalHeight = 220
+        Ratio = OriginalHeight / OriginalWidth
+        Size = New Size(OriginalWidth, OriginalHeight)
+        Visible = True
+        For Each TempCommand As String In New String() {"Move", "Rotate", "Width", "Height", "WidthHeight"}
+            Dim TempHandle As New CircleClass
+            TempHandle.Name = TempCommand
+            TempHandle.Size = New Size(8, 8)
+            SelectedObjectShapes.Add(TempHandle, TempCommand)
+        Next
+    End Sub
 
     Public Function Clone() As LabelClass
         Dim TempLabel As New LabelClass
@@ -98,6 +119,73 @@ Public Class LabelClass
         Next
         TempList.Add("[EndLabel]")
     End Sub
+    ''' <summary>
+    ''' Reads back what SaveToList writes, from the line after "[StartLabel]", and returns the index
+    ''' of the "[EndLabel]" line itself, like the other loaders. Each "[StartShape]" block becomes
+    ''' the class its [Name] gives; Input Text shapes also go into InputTexts, and the last UPC is
+    ''' linked again to the last UPC Text, as CopyTo does.
+    ''' </summary>
+    Public Function LoadFromList(ByRef TempList As List(Of String), ByVal TempStartIdx As Integer) As Integer
+        Dim TempLine As String = ""
+        Dim TempStr() As String
+        Dim TempShape As Object = Nothing
+        Dim TempUPC As UPCClass = Nothing
+        Dim TempUPCText As UPCTextClass = Nothing
+        Dim TempIdx As Integer = TempStartIdx
+        Do
+            TempLine = TempList(TempIdx)
+            TempIdx += 1
+            Select Case TempLine
+                Case "[Position]"
+                    TempStr = TempList(TempIdx).Split(","c)
+                    Position = New Point(TempStr(0), TempStr(1))
+                Case "[Size]"
+                    TempStr = TempList(TempIdx).Split(","c)
+                    Size = New Size(TempStr(0), TempStr(1))
+                Case "[Ratio]"
+                    Ratio = Val(TempList(TempIdx))
+                Case "[OriginalSize]"
+                    TempStr = TempList(TempIdx).Split(","c)
+                    OriginalWidth = TempStr(0)
+                    OriginalHeight = TempStr(1)
+                Case "[Visible]"
+                    Visible = TempList(TempIdx)
+                Case "[Modified]"
+                    Modified = TempList(TempIdx)
+                Case "[Key]"
+                    Key = TempList(TempIdx)
+                Case "[StartBackground]"
+                    Background = New BackgroundClass
+                    TempIdx = Background.LoadFromList(TempList, TempIdx)
+                Case "[StartShape]"
+                    ' The block opens with "[Name]", so the line after it names the class.
+                    Select Case TempList(TempIdx + 1)
+                        Case "Circle"
+                            TempShape = New CircleClass
+                        Case "Rectangle"
+                            TempShape = New RectangleClass
+                        Case "Triangle"
+                            TempShape = New TriangleClass
+                        Case "Text"
+                            TempShape = New TextClass
+                        Case "Input Text"
+                            TempShape = New InputTextClass
+                            InputTexts.Add(TempShape)
+                        Case "UPC"
+                            TempShape = New UPCClass
+                            TempUPC = TempShape
+                        Case "UPC Text"
+                            TempShape = New UPCTextClass
+                            TempUPCText = TempShape
+                    End Select
+                    TempIdx = TempShape.LoadFromList(TempList, TempIdx)
+                    Shapes.Add(TempShape)
+            End Select
+            TempLine = TempList(TempIdx)
+        Loop Until TempLine = "[EndLabel]"
+        If Not IsNothing(TempUPC) And Not IsNothing(TempUPCText) Then TempUPC.UPCTextObject = TempUPCText
+        Return TempIdx
+    End Function
     Public Sub DrawLabel(ByRef TempPictureBox As PictureBox)
         If Visible = False Then Exit Sub
         Dim XRatio As Single

@@ -61,11 +61,11 @@ Partial Public Class fLabelsSetup
             ' order.
             flowPic.Tag = Format(flowLabelTemplates.Controls.Count, "") 'tag is counter number
             flowPic.Image = New Bitmap(picLabelTemplate.Width, labelPicHeigth)
-            ' DrawLabel draws the current label into the current picture, so both are pointed at
-            ' this template before drawing; the editor resets them after the loop.
+            ' The thumbnail is drawn from the current label into the current picture, so both are
+            ' pointed at this template before drawing; the editor resets them after the loop.
             TempCurrentLabel = temp
             TempCurrentFlowPicture = flowPic
-            TempCurrentLabel.DrawLabel(TempCurrentFlowPicture)
+            fMain.DrawLabelThumb(TempCurrentLabel, TempCurrentFlowPicture)
             flowLabelTemplates.Controls.Add(flowPic)
             AddHandler flowPic.Click, AddressOf picLabelTemplate_Click
         Next
@@ -91,6 +91,18 @@ Partial Public Class fLabelsSetup
             ' has to handle Nothing.
             TempCurrentLabel = Nothing
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Draws the current label into picLabel at the picture's size, which the zoom sets, with the
+    ''' handles of the shape in DrawObjectCenter, and redraws its thumbnail. Without a current label
+    ''' there is nothing to draw.
+    ''' </summary>
+    Private Sub DrawCurrentLabel()
+        If IsNothing(TempCurrentLabel) Then Exit Sub
+        TempCurrentLabel.Size = picLabel.Size
+        TempCurrentLabel.DrawLabel(picLabel)
+        If Not IsNothing(TempCurrentFlowPicture) Then fMain.DrawLabelThumb(TempCurrentLabel, TempCurrentFlowPicture)
     End Sub
 
     Private Sub HighlightSelectedObject()
@@ -203,6 +215,9 @@ Partial Public Class fLabelsSetup
         'copy the temp work labels back to the project template labels
         Prg.LabelTemplates.Clear()
         For Each temp As LabelClass In TempWorkLabels
+            ' Pages and prints draw the selection handles of a label that still has a selected
+            ' shape, so the selection stays in the editor.
+            temp.DrawObjectCenter = Nothing
             Prg.LabelTemplates.Add(temp)
         Next
         ' The flag tells the rest of the program the templates need saving.

@@ -227,6 +227,34 @@ Partial Public Class fLabelsSetup
         FillShapesList()
     End Sub
 
+    Private Sub mstripAddText_Click(sender As System.Object, e As System.EventArgs) Handles mstripAddText.Click
+        Dim TempNewShape As New TextClass
+        TempNewShape.Value = "Text"
+        AddTextShape(TempNewShape)
+    End Sub
+
+    Private Sub mstripAddInputText_Click(sender As System.Object, e As System.EventArgs) Handles mstripAddInputText.Click
+        Dim TempNewShape As New InputTextClass
+        ' Edit mode on the page finds the inputs of a label in InputTexts.
+        TempCurrentLabel.InputTexts.Add(TempNewShape)
+        AddTextShape(TempNewShape)
+    End Sub
+
+    ''' <summary>
+    ''' Puts a text shape at the picture's centre, sized to its measured text with a 2 px margin, as
+    ''' the UPC text is.
+    ''' </summary>
+    Private Sub AddTextShape(ByVal TempNewShape As GeneralShapeClass)
+        Dim G As Graphics = Graphics.FromImage(New Bitmap(1, 1))
+        Dim SizeF As SizeF = G.MeasureString(TempNewShape.Value, TempNewShape.Font)
+        G.Dispose()
+        TempNewShape.Size = New Size(SizeF.Width + 2, SizeF.Height + 2)
+        TempNewShape.Position = New Point(picLabel.Width / 2 * (1 / Val(comboZoom.Text)), picLabel.Height / 2 * (1 / Val(comboZoom.Text)))
+        TempCurrentLabel.Shapes.Add(TempNewShape)
+        DrawCurrentLabel()
+        FillShapesList()
+    End Sub
+
     Private Sub comboZoom_TextChanged(sender As System.Object, e As System.EventArgs) Handles comboZoom.TextChanged
         Dim TempZoom As Single = Val(comboZoom.Text)
         ' Val gives 0 for empty or non-numeric text, so partial input leaves the size unchanged.

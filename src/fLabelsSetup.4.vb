@@ -93,7 +93,7 @@ Partial Public Class fLabelsSetup
 
             'Remove input texts
             If TempCutObject.Name = "Input Text" Then
-                TempCurrentLabel.InputTexts.RemoveAt(TempCurrentLabel.InputTexts.BinarySearch(TempSelectedObject))
+                TempCurrentLabel.InputTexts.Remove(TempSelectedObject)
             End If
 
             TempAllowSelection = True

@@ -314,11 +314,11 @@ Partial Class fMain
         Me.flowDocumentTemplates.BackColor = System.Drawing.Color.FromArgb(CType(CType(150, Byte), Integer), CType(CType(150, Byte), Integer), CType(CType(150, Byte), Integer))
         Me.flowDocumentTemplates.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.flowDocumentTemplates.Controls.Add(Me.bPageTemplate)
-        Me.flowDocumentTemplates.Location = New System.Drawing.Point(568, 107)
+        Me.flowDocumentTemplates.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.flowDocumentTemplates.Location = New System.Drawing.Point(0, 171)
         Me.flowDocumentTemplates.Name = "flowDocumentTemplates"
-        Me.flowDocumentTemplates.Size = New System.Drawing.Size(107, 111)
+        Me.flowDocumentTemplates.Size = New System.Drawing.Size(150, 180)
         Me.flowDocumentTemplates.TabIndex = 6
-        Me.flowDocumentTemplates.Visible = False
         '
         'bPageTemplate
         '
@@ -463,6 +463,7 @@ Partial Class fMain
         '
         Me.panelLeft.Controls.Add(Me.panelFlowLabelTemplates)
         Me.panelLeft.Controls.Add(Me.panelLabelTemplates)
+        Me.panelLeft.Controls.Add(Me.flowDocumentTemplates)
         Me.panelLeft.Controls.Add(Me.panelLeftPageTemplate)
         Me.panelLeft.Dock = System.Windows.Forms.DockStyle.Left
         Me.panelLeft.Location = New System.Drawing.Point(0, 0)
@@ -504,7 +505,6 @@ Partial Class fMain
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(922, 690)
-        Me.Controls.Add(Me.flowDocumentTemplates)
         Me.Controls.Add(Me.panelMain)
         Me.Controls.Add(Me.MenuStrip1)
         Me.HelpButton = True

@@ -142,6 +142,21 @@ Public Class fMain
     End Sub
 
     ''' <summary>
+    ''' Draws the template scaled into the thumbnail's own size. Label Templates Setup uses it for
+    ''' its thumbnails too.
+    ''' </summary>
+    Public Sub DrawLabelThumb(ByRef TempLabel As LabelClass, ByRef TempPic As PictureBox)
+        Dim TempBitmap As New Bitmap(TempPic.Width, TempPic.Height)
+        Dim TempGraphic As Graphics = Graphics.FromImage(TempBitmap)
+
+        General.GraphicsSetHighQuality(TempGraphic)
+        TempLabel.DrawLabel(TempGraphic, 0, 0, TempBitmap.Width, TempBitmap.Height, False)
+        TempGraphic.Dispose()
+
+        TempPic.Image = TempBitmap
+    End Sub
+
+    ''' <summary>
     ''' Button text is the printer name, then a new line, then columns x rows, such as "4 x 12". Tag
     ''' holds the template index read by bPageTemplate_Click.
     ''' </summary>
@@ -405,9 +420,9 @@ Public Class fMain
             End If
 
             Prg.Document.Modified = False
-            ' The open folder is the text before the last backslash. "C:\Labels\a.plm2" gives
-            ' "C:\Labels".
-            Prg.OpenPath = TempFilename.Substring(0, TempFilename.LastIndexOf("\"))
+            ' The open folder is the text before the last backslash or slash. "C:\Labels\a.plm2"
+            ' gives "C:\Labels".
+            Prg.OpenPath = General.GetFilePath(TempFilename)
 
             Me.Text = "Power Label Maker 2 - " & TempFilename
 
@@ -824,7 +839,7 @@ Public Class fMain
 
                 Prg.Document.Modified = False
 
-                Prg.OpenPath = OpenDialog.FileName.Substring(0, OpenDialog.FileName.LastIndexOf("\"))
+                Prg.OpenPath = General.GetFilePath(OpenDialog.FileName)
             End If
         End If
     End Sub

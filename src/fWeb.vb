@@ -1,0 +1,6 @@
+''' <summary>
+''' Never shown: holds the browser control that fMain uses to download the update file.
+''' </summary>
+Public Class fWeb
+
+End Class
