@@ -48,13 +48,9 @@ Partial Public Class GeneralClass
     End Function
 
     ''' <summary>
-    ''' TempFormat holds [name], [x] and [y]; [x] and [y] are inches, as fPrintSettings builds them
-    ''' for the document's paper.
+    ''' TempFormat holds [name], [x] and [y]; [x] and [y] are inches, built as fPrintSettings builds
+    ''' them for the document's paper. The list is in the order of the printer's PaperSizes.
     ''' </summary>
-    Private Function PaperSizeText(ByVal TempPaperSize As PaperSize, ByVal TempFormat As String) As String
-        Return TempFormat.Replace("[name]", TempPaperSize.PaperName).Replace("[x]", Format(TempPaperSize.Width / 100, "")).Replace("[y]", Format(TempPaperSize.Height / 100, ""))
-    End Function
-
     Public Function GetPrinterPageFormats(ByVal TempPrinterName As String, ByVal TempFormat As String) As List(Of String)
         Dim TempList As New List(Of String)
         Dim TempSettings As New PrinterSettings
@@ -62,7 +58,7 @@ Partial Public Class GeneralClass
 
         TempSettings.PrinterName = TempPrinterName
         For Each TempPaperSize In TempSettings.PaperSizes
-            TempList.Add(PaperSizeText(TempPaperSize, TempFormat))
+            TempList.Add(TempFormat.Replace("[name]", TempPaperSize.PaperName).Replace("[x]", Format(TempPaperSize.Width / 100, "")).Replace("[y]", Format(TempPaperSize.Height / 100, "")))
         Next
         Return TempList
     End Function
@@ -77,7 +73,7 @@ Partial Public Class GeneralClass
 
         TempSettings.PrinterName = TempPrinterName
         TempPaperSize = TempSettings.DefaultPageSettings.PaperSize
-        Return PaperSizeText(TempSettings.PaperSizes(GetPaperSizeIndex(TempSettings, Nothing, TempPaperSize.Width & "," & TempPaperSize.Height)), TempFormat)
+        Return GetPrinterPageFormats(TempPrinterName, TempFormat)(GetPaperSizeIndex(TempSettings, Nothing, TempPaperSize.Width & "," & TempPaperSize.Height))
     End Function
 
     Public Function GetPrinterResolutions(ByVal TempPrinterName As String, ByVal TempFormat As String) As List(Of String)

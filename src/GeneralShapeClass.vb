@@ -20,9 +20,9 @@ Public Class GeneralShapeClass
     Public Fill As Brush
     Public LastRenderedPosition As Point 'nicht speichern, für die Anzeige der Koordinaten beim Verschieben
     ''' <summary>
-    ''' Text shapes (exactly "Text", "Input Text" or "UPC Text") write a font block and their value
-    ''' and need a Font. All others write border width and colour and need a Border. Background must
-    ''' be set for every shape.
+    ''' Text shapes (exactly "Text", "Input Text" or "UPC Text") write a font block and need a Font.
+    ''' All others write border width and colour and need a Border. Every shape writes its value, so
+    ''' a barcode keeps its number. Background must be set for every shape.
     ''' </summary>
     Public Sub SaveToList(ByRef TempList As List(Of String))
         TempList.Add("[StartShape]")
@@ -40,14 +40,14 @@ Public Class GeneralShapeClass
             TempList.Add("[FontAlignment]")
             TempList.Add(Alignment.ToString)
             TempList.Add("[EndFont]")
-            TempList.Add("[Value]")
-            TempList.Add(Value)
         Else
             TempList.Add("[BorderWidth]")
             TempList.Add(Border.Width.ToString)
             TempList.Add("[BorderColor]")
             TempList.Add(General.GetColorString(Border.Color, "A,R,G,B"))
         End If
+        TempList.Add("[Value]")
+        TempList.Add(Value)
         TempList.Add("[Radius]")
         TempList.Add(Radius.ToString)
         TempList.Add("[Angle]")

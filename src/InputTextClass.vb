@@ -1,6 +1,7 @@
 Imports System.Drawing.Drawing2D
 ''' <summary>
-''' Placeholder for user input, drawn as a rotated outline without text.
+''' Placeholder for user input: its text is drawn like a text shape's, and the editor shows it as a
+''' rotated outline.
 ''' </summary>
 Public Class InputTextClass
     Inherits GeneralShapeClass
@@ -32,6 +33,22 @@ Public Class InputTextClass
         TempObject.Value = Value
         TempObject.Font = Font
         TempObject.Alignment = Alignment
+    End Sub
+    ''' <summary>
+    ''' Draws the entered text the way a text shape with the same box, font, alignment and
+    ''' background draws its own.
+    ''' </summary>
+    Public Sub DrawShape(ByRef g As Graphics, Optional ByVal TempScaleX As Single = 1.0F, Optional ByVal TempScaleY As Single = 1.0F)
+        Dim TempText As New TextClass
+        TempText.Position = Position
+        TempText.Size = Size
+        TempText.Angle = Angle
+        TempText.Radius = Radius
+        TempText.Value = Value
+        TempText.Font = Font
+        TempText.Alignment = Alignment
+        TempText.Background = Background
+        TempText.DrawShape(g, TempScaleX, TempScaleY)
     End Sub
     ''' <summary>
     ''' The box is built in zoomed coordinates; the transform undoes the zoom, rotates about
