@@ -169,24 +169,26 @@ Public Class ProgramClass
         Next
     End Sub
     ''' <summary>
-    ''' Expects at least one line, because the first line is read before the count is checked.
-    ''' Existing document templates are always cleared first.
+    ''' Existing document templates are always cleared first. An empty list, as a file saved
+    ''' without page templates gives, leaves none.
     ''' </summary>
     Sub LoadPrinterTemplates(ByVal TempList As List(Of String))
         Dim TempScannedLine As String
         Dim idx As Integer = Nothing
         idx = 0
         DocumentTemplates.Clear()
-        Do
-            TempScannedLine = TempList(idx)
-            idx += 1
-            Select Case TempScannedLine
-                Case "[StartDocument]"
-                    Dim TempDocumentTemplate As New DocumentClass
-                    idx = TempDocumentTemplate.LoadFromList(TempList, idx)
-                    DocumentTemplates.Add(TempDocumentTemplate)
-            End Select
-        Loop While idx <= TempList.Count - 1
+        If TempList.Count > 0 Then
+            Do
+                TempScannedLine = TempList(idx)
+                idx += 1
+                Select Case TempScannedLine
+                    Case "[StartDocument]"
+                        Dim TempDocumentTemplate As New DocumentClass
+                        idx = TempDocumentTemplate.LoadFromList(TempList, idx)
+                        DocumentTemplates.Add(TempDocumentTemplate)
+                End Select
+            Loop While idx <= TempList.Count - 1
+        End If
     End Sub
     Sub SavePrinterTemplates(ByRef TempList As List(Of String))
         For Each TempDocumentTemplate As DocumentClass In Prg.DocumentTemplates

@@ -17,11 +17,13 @@ Public Module TestSupport
     End Sub
 
     ''' <summary>
-    ''' A fresh main window, loaded as the program loads it, past the first-run welcome.
+    ''' A fresh main window, loaded as the program loads it, past the first-run welcome, with more
+    ''' settings lines if given.
     ''' </summary>
-    Public Function StartMain() As fMain
-        IO.File.WriteAllLines(Application.StartupPath & "/PLM2 Settings.txt", {"[FirstRun]", "False", "[DefaultZoom]", "1"})
+    Public Function StartMain(ParamArray TempSettings() As String) As fMain
+        ' The old window saves the settings as it closes, so the new ones are written after.
         Global.Power_Label_Maker.My.MyProject.Forms.fMain = Nothing
+        IO.File.WriteAllLines(Application.StartupPath & "/PLM2 Settings.txt", {"[FirstRun]", "False", "[DefaultZoom]", "1"}.Concat(TempSettings))
         Global.Power_Label_Maker.My.MyProject.Forms.fMain.Show()
         Application.DoEvents()
         IO.Directory.CreateDirectory(TestFolder)
@@ -29,16 +31,17 @@ Public Module TestSupport
     End Function
 
     ''' <summary>
-    ''' Runs TempAction, which opens a modal dialog or message box, and hands that window to
+    ''' Runs TempAction, which opens modal dialogs or message boxes, and hands each of them to
     ''' TempAnswer once it is shown. The message of a message box is read with MessageText.
     ''' </summary>
     Public Sub Answer(ByVal TempAction As Action, ByVal TempAnswer As Action(Of Form))
         Dim TempTimer As New Timer
+        Dim TempAnswered As New List(Of Form)
         TempTimer.Interval = 200
         AddHandler TempTimer.Tick, Sub()
                                        For Each TempForm As Form In Application.OpenForms
-                                           If TempForm.Modal AndAlso TempForm.Visible Then
-                                               TempTimer.Stop()
+                                           If TempForm.Modal AndAlso TempForm.Visible AndAlso Not TempAnswered.Contains(TempForm) Then
+                                               TempAnswered.Add(TempForm)
                                                TempAnswer(TempForm)
                                                Exit For
                                            End If
@@ -47,6 +50,25 @@ Public Module TestSupport
         TempTimer.Start()
         TempAction()
         TempTimer.Stop()
+    End Sub
+
+    ''' <summary>
+    ''' Types TempText into a file dialog's name box or an input box and presses its OK, Open or
+    ''' Save button; a message box is only confirmed.
+    ''' </summary>
+    Public Sub TypeAndConfirm(ByVal TempForm As Form, ByVal TempText As String)
+        Dim TempControls As New Queue(Of Control)
+        Dim TempButton As Button = Nothing
+        TempControls.Enqueue(TempForm)
+        While TempControls.Count > 0
+            Dim TempControl As Control = TempControls.Dequeue
+            If (TypeOf TempControl Is TextBox Or TempControl.GetType Is GetType(ComboBox)) AndAlso Not TempControl.Text.StartsWith("(") Then TempControl.Text = TempText
+            If TypeOf TempControl Is Button AndAlso {"OK", "Open", "Save"}.Contains(TempControl.Text) Then TempButton = TempControl
+            For Each TempChild As Control In TempControl.Controls
+                TempControls.Enqueue(TempChild)
+            Next
+        End While
+        TempButton.PerformClick()
     End Sub
 
     ''' <summary>
