@@ -109,4 +109,63 @@ Public Class LabelModelTests
         Next
         Assert.InRange(TempDark, 40, 140)
     End Sub
+
+    ''' <summary>
+    ''' Arrows and Space leave a label through its neighbours: left and right wrap to the row
+    ''' before or after, top and bottom to the column before or after, and the corners end there.
+    ''' </summary>
+    <Fact>
+    Public Sub NeighboursWrapAtTheGridEdges()
+        Dim TempPage As New PageClass
+        TempPage.GenerateLabels()
+        Assert.Equal("4,1", TempPage.GetLabelLeft(TempPage.Labels("1,2")).Key)
+        Assert.Null(TempPage.GetLabelLeft(TempPage.Labels("1,1")))
+        Assert.Equal("1,2", TempPage.GetLabelRight(TempPage.Labels("4,1")).Key)
+        Assert.Null(TempPage.GetLabelRight(TempPage.Labels("4,12")))
+        Assert.Equal("1,12", TempPage.GetLabelTop(TempPage.Labels("2,1")).Key)
+        Assert.Equal("2,1", TempPage.GetLabelBottom(TempPage.Labels("1,12")).Key)
+        ' A point in the gap between two labels is on no label.
+        TempPage.ColumnSpacing = 10
+        Assert.Equal("", TempPage.FindLabelKey(New Rectangle(0, 0, 403, 1200), New Point(98, 50)))
+        Assert.Equal("2,1", TempPage.FindLabelKey(New Rectangle(0, 0, 403, 1200), New Point(104, 50)))
+    End Sub
+
+    ''' <summary>
+    ''' Eleven digits get their check digit; the bars are the UPC-A modules between guard bars and
+    ''' white margins, 4 + 95 + 4 of them.
+    ''' </summary>
+    <Fact>
+    Public Sub BarcodeGetsItsCheckDigitAndGuardBars()
+        Dim TempUPC As New UPCClass
+        TempUPC.UPCTextObject = New UPCTextClass
+        TempUPC.Value = "05333476829"
+        TempUPC.DrawShape(Graphics.FromImage(New Bitmap(200, 100)))
+        Dim TempBits As String = GetPrivate(TempUPC, "UPCBits")
+
+        Assert.Equal("053334768290", TempUPC.UPCTextObject.Value)
+        Assert.Equal(103, TempBits.Length)
+        Assert.StartsWith("0000101" & "0001101", TempBits)
+        Assert.Equal("01010", TempBits.Substring(49, 5))
+        Assert.EndsWith("1110010" & "1010000", TempBits)
+    End Sub
+
+    ''' <summary>
+    ''' The printed number loses its check digit, then its leading zeros, as the View menu says.
+    ''' </summary>
+    <Fact>
+    Public Sub BarcodeTextDropsCheckDigitAndLeadingZeros()
+        Dim TempText As New UPCTextClass
+        Dim TempDark As New List(Of Integer)
+        TempText.Value = "003334768290"
+        TempText.Position = New Point(150, 20)
+        TempText.Size = New Size(300, 40)
+        For Each TempShow As Boolean() In {New Boolean() {True, True}, New Boolean() {False, True}, New Boolean() {False, False}}
+            Dim TempBitmap As New Bitmap(300, 40)
+            Prg.ShowCRC = TempShow(0)
+            Prg.ShowLeadingZeros = TempShow(1)
+            TempText.DrawShape(Graphics.FromImage(TempBitmap))
+            TempDark.Add(Enumerable.Range(0, 300 * 40).Count(Function(TempPixel) TempBitmap.GetPixel(TempPixel Mod 300, TempPixel \ 300).A > 128))
+        Next
+        Assert.True(TempDark(0) > TempDark(1) And TempDark(1) > TempDark(2))
+    End Sub
 End Class
