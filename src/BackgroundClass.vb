@@ -2,8 +2,8 @@ Public Class BackgroundClass
     Implements IDisposable
 
     ''' <summary>
-    ''' Setting the file reloads BackImage: a path containing ":" is used as given, any other is
-    ''' taken relative to Application.StartupPath, and an empty string leaves no image.
+    ''' Setting the file reloads BackImage: a rooted path or one containing ":" is used as given,
+    ''' any other is taken relative to Application.StartupPath, and an empty string leaves no image.
     ''' </summary>
     Public Property PictureFile() As String
         Get
@@ -14,7 +14,7 @@ Public Class BackgroundClass
             BackImage = Nothing
             Try
                 If PictureFile <> "" Then
-                    If PictureFile.Contains(":") = True Then
+                    If PictureFile.Contains(":") Or IO.Path.IsPathRooted(PictureFile) Then
                         BackImage = New Bitmap(PictureFile)
                     Else
                         BackImage = New Bitmap(Application.StartupPath & "\" & PictureFile)

@@ -308,6 +308,7 @@ Public Class LabelClass
         End If
         Temp.DrawString(ModGeneral.General.Decrypt("2356", "lŒ=û*hå™4y²ºŽÐ6" & Chr(16)), New Font("Arial", 12), Brushes.Black, 0, 0)
         i.DrawImage(TempBitmap, TempX1, TempY1, TempWidth, TempHeight)
+        Temp.Dispose()
     End Sub
     ''' <summary>
     ''' The arguments are fractions of the label. For example, 0.25 with OriginalWidth 800 gives X

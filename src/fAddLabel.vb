@@ -3,9 +3,13 @@
 ''' </summary>
 Public Class fAddLabel
 
+    ''' <summary>
+    ''' Read from the boxes' text: Mono drops the first edit after the dialog is shown again, so
+    ''' Value can lag behind what the boxes show.
+    ''' </summary>
     Public ReadOnly Property LabelSize() As SizeF
         Get
-            Return New SizeF(numWidth.Value, numHeight.Value)
+            Return New SizeF(Val(numWidth.Text), Val(numHeight.Text))
         End Get
     End Property
 

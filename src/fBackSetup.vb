@@ -146,7 +146,9 @@ Public Class fBackSetup
             TempCurrentFlowPicture = flowBackTemplates.Controls(0)
             TempCurrentFlowPicture.BorderStyle = BorderStyle.Fixed3D
             groupBackSetup.Enabled = True
-            TempCurrentBack.DrawBackground(picBackground)
+            ' The colour buttons and the boxes show the selected template, as a thumbnail click does.
+            ShowButtonsColors()
+            UpdateText()
         Else
             picBackground.Visible = False
             groupBackSetup.Enabled = False

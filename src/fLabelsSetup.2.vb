@@ -77,6 +77,8 @@ Partial Public Class fLabelsSetup
             ' templates until OK.
             TempCurrentLabel = TempWorkLabels.Item(0)
             TempCurrentFlowPicture = pic
+            ' The editor picture takes its height from the label's ratio, as a thumbnail click does.
+            picLabel.Height = CInt(CSng(picLabel.Width * TempCurrentLabel.Ratio))
             SplitContainer2.Panel2.Enabled = True
             picLabel.Visible = True
             flowBackTemplates.Enabled = True
@@ -94,15 +96,16 @@ Partial Public Class fLabelsSetup
     End Sub
 
     ''' <summary>
-    ''' Draws the current label into picLabel at the picture's size, which the zoom sets, with the
-    ''' handles of the shape in DrawObjectCenter, and redraws its thumbnail. Without a current label
+    ''' Redraws the thumbnail, then the current label into picLabel at the picture's size, which the
+    ''' zoom sets, with the handles of the shape in DrawObjectCenter; picLabel comes last so the
+    ''' handles FindClosestCommand reads are where the editor shows them. Without a current label
     ''' there is nothing to draw.
     ''' </summary>
     Private Sub DrawCurrentLabel()
         If IsNothing(TempCurrentLabel) Then Exit Sub
         TempCurrentLabel.Size = picLabel.Size
-        TempCurrentLabel.DrawLabel(picLabel)
         If Not IsNothing(TempCurrentFlowPicture) Then fMain.DrawLabelThumb(TempCurrentLabel, TempCurrentFlowPicture)
+        TempCurrentLabel.DrawLabel(picLabel)
     End Sub
 
     Private Sub HighlightSelectedObject()

@@ -162,6 +162,7 @@ Partial Public Class fLabelsSetup
             AddHandler TempCurrentFlowPicture.Click, AddressOf picLabelTemplate_Click
             TempAllowSelection = True
             DrawCurrentLabel()
+            FillShapesList()
         Else
             MsgBox("No label selected in the page.")
         End If

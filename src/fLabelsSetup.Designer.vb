@@ -320,7 +320,6 @@ Partial Class fLabelsSetup
         Me.mAddCurrentLabel.Name = "mAddCurrentLabel"
         Me.mAddCurrentLabel.Size = New System.Drawing.Size(223, 22)
         Me.mAddCurrentLabel.Text = "Add current document label"
-        Me.mAddCurrentLabel.Visible = False
         '
         'ToolStripSeparator7
         '

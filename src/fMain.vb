@@ -323,9 +323,8 @@ Public Class fMain
         TempArea = New Rectangle(TempAreaX, TempAreaY, TempAreaWidth, TempAreaHeight)
         TempArea = ev.MarginBounds
 
+        ' ev.Graphics belongs to the print job, which still needs it after this handler.
         TempCurrentPage.PrintPage(TempGraphic, TempArea, True)
-
-        TempGraphic.Dispose()
     End Sub
 
     ''' <summary>

@@ -73,7 +73,7 @@ Public Class fPageSetup
         TempGraphics.Clear(Color.White)
         If Not IsNothing(TempCurrentDocument) Then
             Dim TempPage As New PageClass
-            Dim TempPaper As Rectangle = TempCurrentDocument.PageSettings.Bounds
+            Dim TempPaper As Rectangle = PaperBounds(TempCurrentDocument.PageSettings)
             Dim TempScale As Single = Math.Min((picPreview.Width - 3) / TempPaper.Width, (picPreview.Height - 3) / TempPaper.Height)
             Dim TempMargins As Printing.Margins = TempCurrentDocument.PageSettings.Margins
             TempPage.Columns = TempCurrentDocument.Columns
@@ -123,8 +123,21 @@ Public Class fPageSetup
 
     Private Sub PrintCalibrationPage(ByVal sender As Object, ByVal ev As System.Drawing.Printing.PrintPageEventArgs)
         Dim TempPage As New PageClass
-        TempPage.PrintCalibration(ev.Graphics, ev.PageBounds)
+        ' Mono draws text on a printer page as if Display units were points; in points scaled to
+        ' hundredths of an inch, text and lines meet.
+        ev.Graphics.PageUnit = GraphicsUnit.Point
+        ev.Graphics.ScaleTransform(0.72, 0.72)
+        TempPage.PrintCalibration(ev.Graphics, PaperBounds(ev.PageSettings))
     End Sub
+
+    ''' <summary>
+    ''' The whole paper, turned for landscape. Mono's PageSettings.Bounds leave out the margins
+    ''' and its PageBounds stay upright in landscape.
+    ''' </summary>
+    Private Function PaperBounds(ByVal TempSettings As Printing.PageSettings) As Rectangle
+        If TempSettings.Landscape Then Return New Rectangle(0, 0, TempSettings.PaperSize.Height, TempSettings.PaperSize.Width)
+        Return New Rectangle(0, 0, TempSettings.PaperSize.Width, TempSettings.PaperSize.Height)
+    End Function
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Prg.DocumentTemplates.Clear()

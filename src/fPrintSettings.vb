@@ -96,7 +96,20 @@ Public Class fPrintSettings
         groupSettings.Enabled = True
     End Sub
 
+    ''' <summary>
+    ''' The lists are filled in the order of the printer's PaperSizes, PrinterResolutions and
+    ''' PaperSources, so each selected index picks its item there.
+    ''' </summary>
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        TempCurrentDocument.PrinterSettings.PrinterName = comboPrinters.SelectedItem
+        TempCurrentDocument.PageSettings.PrinterSettings.PrinterName = comboPrinters.SelectedItem
+        TempCurrentDocument.PageSettings.PaperSize = TempCurrentDocument.PrinterSettings.PaperSizes(comboPageFormats.SelectedIndex)
+        TempCurrentDocument.PageSettings.PrinterResolution = TempCurrentDocument.PrinterSettings.PrinterResolutions(comboResolutions.SelectedIndex)
+        ' The PDF printer has no sources, so the list can stay empty.
+        If comboSources.SelectedIndex > -1 Then TempCurrentDocument.PageSettings.PaperSource = TempCurrentDocument.PrinterSettings.PaperSources(comboSources.SelectedIndex)
+        TempCurrentDocument.PageSettings.Landscape = radioHorizontal.Checked
+        TempCurrentDocument.PrintInColor = checkColor.Checked
+        TempCurrentDocument.PageSettings.Color = checkColor.Checked
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
