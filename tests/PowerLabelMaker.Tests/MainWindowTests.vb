@@ -177,6 +177,11 @@ Public Class MainWindowTests
                                                                                       End Sub)
         Assert.Equal("Lot 7", Prg.CurrentInput.Value)
         Assert.True(CurrentPage.Labels("2,1").Modified)
+        ' The text went into the quick list, which can be cleared.
+        Dim TempEdit As fEditData = Global.Power_Label_Maker.My.MyProject.Forms.fEditData
+        Assert.Contains("Lot 7", TempEdit.ListBox1.Items.Cast(Of String))
+        AnswerMessage(Sub() TempEdit.ClearQuickListToolStripMenuItem.PerformClick(), DialogResult.Yes)
+        Assert.Equal(0, TempEdit.ListBox1.Items.Count)
     End Sub
 
     ''' <summary>
