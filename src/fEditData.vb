@@ -5,8 +5,12 @@ Public Class fEditData
 
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ' Skips duplicates; the sorted list files new entries alphabetically.
-        If Not ListBox1.Items.Contains(tEnterText.Text) Then ListBox1.Items.Add(tEnterText.Text)
+        ' Skips duplicates; the sorted list files new entries alphabetically. Adding can change the
+        ' selection, whose handler copies the selected entry into the box, so the typed text is put
+        ' back.
+        Dim TempText As String = tEnterText.Text
+        If Not ListBox1.Items.Contains(TempText) Then ListBox1.Items.Add(TempText)
+        tEnterText.Text = TempText
 
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()

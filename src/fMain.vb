@@ -1333,14 +1333,14 @@ Public Class fMain
 
     ''' <summary>
     ''' Taking focus away from the toolbar controls turns label keys back on through their
-    ''' LostFocus.
+    ''' LostFocus. The page panel takes it, not a button, which Mono clicks when Space is let go.
     ''' </summary>
     Private Sub picPage_Click(sender As System.Object, e As System.EventArgs) Handles picPage.Click
-        bLabelsSetup.Focus()
+        flowPicPage.Focus()
     End Sub
 
     Private Sub flowPicPage_Click(sender As Object, e As System.EventArgs) Handles flowPicPage.Click
-        bLabelsSetup.Focus()
+        flowPicPage.Focus()
     End Sub
 
     ''' <summary>

@@ -154,7 +154,8 @@ Public Class MainWindowTests
 
     ''' <summary>
     ''' A click picks the nearest input; arrows move within the label and on to the next label;
-    ''' Space goes to the next input; Enter edits an input text in fEditData.
+    ''' Space goes to the next input; Enter edits an input text in fEditData, where a quick-list
+    ''' pick goes in unless other text is typed.
     ''' </summary>
     <Fact>
     Public Sub EditModeMovesBetweenInputsAndEditsThem()
@@ -168,7 +169,17 @@ Public Class MainWindowTests
         Assert.Same(TempFirst.InputTexts(1), Prg.CurrentInput)
         CallPrivate(TempMain, "ProcessCmdKey", New Message, Keys.Right)
         Assert.Same(CurrentPage.Labels("2,1").InputTexts(0), Prg.CurrentInput)
-        CallPrivate(TempMain, "ProcessCmdKey", New Message, Keys.Space)
+        ' Mono clicks the focused button when Space is let go, though ProcessCmdKey took the key.
+        Dim TempDialogs As Integer = 0
+        CallPrivate(TempMain, "picPage_Click", TempMain.picPage, EventArgs.Empty)
+        Answer(Sub()
+                   CallPrivate(TempMain, "ProcessCmdKey", New Message, Keys.Space)
+                   CallPrivate(TempMain.ActiveControl, "OnKeyUp", New KeyEventArgs(Keys.Space))
+               End Sub, Sub(TempForm)
+                            TempDialogs += 1
+                            TempForm.Close()
+                        End Sub)
+        Assert.Equal(0, TempDialogs)
         Assert.Same(CurrentPage.Labels("2,1").InputTexts(1), Prg.CurrentInput)
 
         Answer(Sub() CallPrivate(TempMain, "ProcessCmdKey", New Message, Keys.Enter), Sub(TempForm As fEditData)
@@ -180,6 +191,18 @@ Public Class MainWindowTests
         ' The text went into the quick list, which can be cleared.
         Dim TempEdit As fEditData = Global.Power_Label_Maker.My.MyProject.Forms.fEditData
         Assert.Contains("Lot 7", TempEdit.ListBox1.Items.Cast(Of String))
+        CallPrivate(TempMain, "ProcessCmdKey", New Message, Keys.Left)
+        Answer(Sub() CallPrivate(TempMain, "ProcessCmdKey", New Message, Keys.Enter), Sub(TempForm As fEditData)
+                                                                                          TempForm.ListBox1.SelectedIndex = 0
+                                                                                          TempForm.OK_Button.PerformClick()
+                                                                                      End Sub)
+        Assert.Equal("Lot 7", Prg.CurrentInput.Value)
+        Answer(Sub() CallPrivate(TempMain, "ProcessCmdKey", New Message, Keys.Enter), Sub(TempForm As fEditData)
+                                                                                          TempForm.tEnterText.Text = "Box 9"
+                                                                                          TempForm.OK_Button.PerformClick()
+                                                                                      End Sub)
+        Assert.Equal("Box 9", Prg.CurrentInput.Value)
+        Assert.Equal({"Box 9", "Lot 7"}, TempEdit.ListBox1.Items.Cast(Of String))
         AnswerMessage(Sub() TempEdit.ClearQuickListToolStripMenuItem.PerformClick(), DialogResult.Yes)
         Assert.Equal(0, TempEdit.ListBox1.Items.Count)
     End Sub
