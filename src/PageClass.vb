@@ -610,13 +610,13 @@ Public Class PageClass
     ''' <summary>
     ''' Numbers every shape named "UPC" on visible labels, row by row and left to right, with no
     ''' gaps. Starting at 1000 with UPC shapes on "1,1" and "2,1" gives 1000 and 1001. A label with
-    ''' two UPC shapes takes two numbers, and hidden labels take none. Counting past
-    ''' Integer.MaxValue throws OverflowException.
+    ''' two UPC shapes takes two numbers, and hidden labels take none. An 11-digit start such as
+    ''' 12345678901 counts on.
     ''' </summary>
-    Public Sub AutoUPC(ByVal TempStartValue As Integer)
+    Public Sub AutoUPC(ByVal TempStartValue As Long)
         'Find first label, and start numbering
         Dim TempShape
-        Dim TempValue As Integer
+        Dim TempValue As Long
         Dim CIdx, RIdx As Integer
         CIdx = 1
         RIdx = 1

@@ -409,6 +409,9 @@ Partial Class fMain
         Me.striptUpcStart.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.striptUpcStart.Name = "striptUpcStart"
         Me.striptUpcStart.Size = New System.Drawing.Size(100, 25)
+        ' Mono lays the item out at its text box's preferred size, the width of the text typed.
+        Me.striptUpcStart.TextBox.MinimumSize = New System.Drawing.Size(100, 0)
+        Me.striptUpcStart.TextBox.MaximumSize = New System.Drawing.Size(100, 0)
         '
         'stripAutoUPC
         '

@@ -288,21 +288,27 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' Auto UPC numbers the barcodes of visible labels only, row by row.
+    ''' Auto UPC numbers the barcodes of visible labels only, row by row, from an 11-digit start
+    ''' typed into the box, which keeps its designed width.
     ''' </summary>
     <Fact>
     Public Sub AutoUPCNumbersVisibleLabels()
         AddTemplate()
         Mouse("MouseDown", "Fill", 1, 1)
         CurrentPage.Labels("2,1").Visible = False
-        TempMain.striptUpcStart.Text = "1000"
+        TempMain.striptUpcStart.Text = "12345678901"
+        Application.DoEvents()
+        Assert.Equal(100, TempMain.striptUpcStart.TextBox.Width)
         TempMain.stripAutoUPC.PerformClick()
-        Assert.Equal("1000", CurrentPage.Labels("1,1").Shapes(3).Value)
+        Assert.Equal("12345678901", CurrentPage.Labels("1,1").Shapes(3).Value)
         Assert.Equal("053334768290", CurrentPage.Labels("2,1").Shapes(3).Value)
-        Assert.Equal("1001", CurrentPage.Labels("3,1").Shapes(3).Value)
-        Assert.Equal("1004", CurrentPage.Labels("2,2").Shapes(3).Value)
+        Assert.Equal("12345678902", CurrentPage.Labels("3,1").Shapes(3).Value)
+        Assert.Equal("12345678905", CurrentPage.Labels("2,2").Shapes(3).Value)
     End Sub
 
+    ''' <summary>
+    ''' The View flags redraw the barcode texts, and Exit saves them as the page shows them.
+    ''' </summary>
     <Fact>
     Public Sub ViewFlagsRedrawTheBarcodeTexts()
         Dim TempImage As Image = TempMain.picPage.Image
