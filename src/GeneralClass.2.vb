@@ -167,4 +167,12 @@ Partial Public Class GeneralClass
         Return TempInfo
     End Function
 
+    ''' <summary>
+    ''' The whole paper, turned for landscape. Mono's PageSettings.Bounds leave out the margins
+    ''' and its PageBounds stay upright in landscape.
+    ''' </summary>
+    Public Function PaperBounds(ByVal TempSettings As PageSettings) As Rectangle
+        If TempSettings.Landscape Then Return New Rectangle(0, 0, TempSettings.PaperSize.Height, TempSettings.PaperSize.Width)
+        Return New Rectangle(0, 0, TempSettings.PaperSize.Width, TempSettings.PaperSize.Height)
+    End Function
 End Class

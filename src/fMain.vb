@@ -305,23 +305,23 @@ Public Class fMain
     End Sub
 
     ''' <summary>
-    ''' PrintPage handler. The current page is drawn into ev.MarginBounds with True, where the
-    ''' screen drawing passes False. HasMorePages is never set, so one page is printed.
+    ''' PrintPage handler. The current page is drawn with True into the paper, turned for
+    ''' landscape, less its margins (ev.MarginBounds on Windows; Mono takes the margins off the
+    ''' upright paper), where the screen drawing passes False. HasMorePages is never set, so one page is printed.
     ''' </summary>
     Private Sub PrintPagePreview(ByVal sender As Object, ByVal ev As System.Drawing.Printing.PrintPageEventArgs)
         Dim TempGraphic As Graphics = ev.Graphics
         Dim TempArea As Rectangle
         Dim TempAreaX As Integer = 0
         Dim TempAreaY As Integer = 0
-        Dim TempAreaWidth As Integer = TempCurrentDocument.PageSettings.PrintableArea.Width
-        Dim TempAreaHeight As Integer = TempCurrentDocument.PageSettings.PrintableArea.Height
+        Dim TempAreaWidth As Integer = General.PaperBounds(TempCurrentDocument.PageSettings).Width
+        Dim TempAreaHeight As Integer = General.PaperBounds(TempCurrentDocument.PageSettings).Height
 
         TempAreaX = TempAreaX + TempCurrentDocument.PageSettings.Margins.Left
         TempAreaY = TempAreaY + TempCurrentDocument.PageSettings.Margins.Top
         TempAreaWidth = TempAreaWidth - TempCurrentDocument.PageSettings.Margins.Right - TempCurrentDocument.PageSettings.Margins.Left
         TempAreaHeight = TempAreaHeight - TempCurrentDocument.PageSettings.Margins.Bottom - TempCurrentDocument.PageSettings.Margins.Top
         TempArea = New Rectangle(TempAreaX, TempAreaY, TempAreaWidth, TempAreaHeight)
-        TempArea = ev.MarginBounds
 
         ' ev.Graphics belongs to the print job, which still needs it after this handler.
         TempCurrentPage.PrintPage(TempGraphic, TempArea, True)

@@ -73,7 +73,7 @@ Public Class fPageSetup
         TempGraphics.Clear(Color.White)
         If Not IsNothing(TempCurrentDocument) Then
             Dim TempPage As New PageClass
-            Dim TempPaper As Rectangle = PaperBounds(TempCurrentDocument.PageSettings)
+            Dim TempPaper As Rectangle = General.PaperBounds(TempCurrentDocument.PageSettings)
             Dim TempScale As Single = Math.Min((picPreview.Width - 3) / TempPaper.Width, (picPreview.Height - 3) / TempPaper.Height)
             Dim TempMargins As Printing.Margins = TempCurrentDocument.PageSettings.Margins
             TempPage.Columns = TempCurrentDocument.Columns
@@ -127,17 +127,8 @@ Public Class fPageSetup
         ' hundredths of an inch, text and lines meet.
         ev.Graphics.PageUnit = GraphicsUnit.Point
         ev.Graphics.ScaleTransform(0.72, 0.72)
-        TempPage.PrintCalibration(ev.Graphics, PaperBounds(ev.PageSettings))
+        TempPage.PrintCalibration(ev.Graphics, General.PaperBounds(ev.PageSettings))
     End Sub
-
-    ''' <summary>
-    ''' The whole paper, turned for landscape. Mono's PageSettings.Bounds leave out the margins
-    ''' and its PageBounds stay upright in landscape.
-    ''' </summary>
-    Private Function PaperBounds(ByVal TempSettings As Printing.PageSettings) As Rectangle
-        If TempSettings.Landscape Then Return New Rectangle(0, 0, TempSettings.PaperSize.Height, TempSettings.PaperSize.Width)
-        Return New Rectangle(0, 0, TempSettings.PaperSize.Width, TempSettings.PaperSize.Height)
-    End Function
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Prg.DocumentTemplates.Clear()

@@ -82,13 +82,43 @@ Public Class PageSetupTests
         Assert.False(TempDocument.PrintInColor Or TempDocument.PageSettings.Color)
     End Sub
 
+    ''' <summary>
+    ''' Black labels of a 3 x 9 landscape template with unequal margins fill the turned paper
+    ''' less its margins: 0.50" from the left, 1.50" from the top, 9.90" x 6.60", seen in the PDF
+    ''' at 50 dots an inch.
+    ''' </summary>
     <Fact>
     Public Sub PrintedPageArrivesAsPdf()
         Dim TempMain As fMain = StartMain()
-        Prg.DocumentTemplates.Add(LetterTemplate)
+        Dim TempTemplate As DocumentClass = LetterTemplate()
+        Dim TempLabel As New LabelClass
+        TempTemplate.Columns = 3
+        TempTemplate.Rows = 9
+        TempTemplate.PageSettings.Margins = New Printing.Margins(50, 60, 150, 40)
+        Prg.DocumentTemplates.Add(TempTemplate)
+        TempLabel.Background.Gradient.StartColor = Color.Black
+        TempLabel.Background.Gradient.EndColor = Color.Black
+        Prg.LabelTemplates.Add(TempLabel)
         CallPrivate(TempMain, "ShowDocumentTemplates")
+        CallPrivate(TempMain, "ShowLabelTemplates")
         CallPrivate(TempMain, "bPageTemplate_Click", TempMain.flowDocumentTemplates.Controls(0), EventArgs.Empty)
-        Assert.Contains("/MediaBox [0 0 792 612]", IO.File.ReadAllText(PrintedPdf(Sub() TempMain.mPrint.PerformClick())))
+        TempMain.comboMode.SelectedItem = "Fill"
+        CallPrivate(TempMain, "picPage_MouseDown", TempMain.picPage, New MouseEventArgs(MouseButtons.Left, 1, 20, 20, 0))
+        Dim TempFile As String = PrintedPdf(Sub() TempMain.mPrint.PerformClick())
+        Assert.Contains("/MediaBox [0 0 792 612]", IO.File.ReadAllText(TempFile))
+
+        Process.Start("pdftoppm", "-r 50 -png -singlefile " & TempFile & " " & TestFolder & "printed").WaitForExit()
+        Dim TempBitmap As New Bitmap(TestFolder & "printed.png")
+        Dim TempInk As New List(Of Point)
+        For TempX As Integer = 0 To TempBitmap.Width - 1
+            For TempY As Integer = 0 To TempBitmap.Height - 1
+                If TempBitmap.GetPixel(TempX, TempY).R < 128 Then TempInk.Add(New Point(TempX, TempY))
+            Next
+        Next
+        Assert.InRange(TempInk.Min(Function(TempPoint) TempPoint.X), 24, 26)
+        Assert.InRange(TempInk.Min(Function(TempPoint) TempPoint.Y), 74, 76)
+        Assert.InRange(TempInk.Max(Function(TempPoint) TempPoint.X), 518, 521)
+        Assert.InRange(TempInk.Max(Function(TempPoint) TempPoint.Y), 403, 406)
     End Sub
 
     ''' <summary>
