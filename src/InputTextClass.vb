@@ -19,7 +19,7 @@ Public Class InputTextClass
         Return TempUPCText
     End Function
     ''' <summary>
-    ''' Border, Font and Fill are shared with the copy by reference. Background is not copied.
+    ''' Border, Font and Fill are shared with the copy by reference. The gradient gets its own object.
     ''' </summary>
     Public Sub CopyTo(ByRef TempObject As InputTextClass)
         TempObject.Angle = Angle
@@ -33,6 +33,8 @@ Public Class InputTextClass
         TempObject.Value = Value
         TempObject.Font = Font
         TempObject.Alignment = Alignment
+        TempObject.Background.Gradient = New GradientClass
+        Background.Gradient.CopyTo(TempObject.Background.Gradient)
     End Sub
     ''' <summary>
     ''' Draws the entered text the way a text shape with the same box, font, alignment and

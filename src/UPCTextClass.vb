@@ -40,6 +40,8 @@ Public Class UPCTextClass
             TempObject.Value = Me.Value
             TempObject.Font = Me.Font
             TempObject.Alignment = Me.Alignment
+            TempObject.Background.Gradient = New GradientClass
+            Me.Background.Gradient.CopyTo(TempObject.Background.Gradient)
         End If
 
     End Sub

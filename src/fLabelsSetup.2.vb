@@ -187,12 +187,12 @@ Partial Public Class fLabelsSetup
                 groupFont.Visible = False
             End If
             groupPlacement.Visible = True
-            ' Placement is shown as a percentage of the editor picture, e.g. X 50 on a 400 pixel
-            ' wide picture shows 12.50.
-            tPosX.Text = Format(TempSelectedObject.Position.X / picLabel.Width * 100, "##0.00")
-            tPosY.Text = Format(TempSelectedObject.Position.Y / picLabel.Height * 100, "##0.00")
-            tWidth.Text = Format(TempSelectedObject.size.Width / picLabel.Width * 100, "##0.00")
-            tHeight.Text = Format(TempSelectedObject.size.height / picLabel.Height * 100, "##0.00")
+            ' Placement is shown as a percentage of the label at every zoom, e.g. X 50 on a label 400
+            ' wide shows 12.50.
+            tPosX.Text = Format(TempSelectedObject.Position.X / TempCurrentLabel.OriginalWidth * 100, "##0.00")
+            tPosY.Text = Format(TempSelectedObject.Position.Y / TempCurrentLabel.OriginalHeight * 100, "##0.00")
+            tWidth.Text = Format(TempSelectedObject.size.Width / TempCurrentLabel.OriginalWidth * 100, "##0.00")
+            tHeight.Text = Format(TempSelectedObject.size.height / TempCurrentLabel.OriginalHeight * 100, "##0.00")
             tAngle.Text = Format(TempSelectedObject.Angle, "##0.00")
             flowProperties.Visible = True
         Else

@@ -72,12 +72,12 @@ Partial Public Class fLabelsSetup
                 hscrollCornerRadius.Maximum = Int(TempSelectedObject.Size.Height / 3 - 2)
             End If
             hscrollCornerRadius.Minimum = 0
-            ' Shown as a percent of the preview size. For example, X 50 on a 200 px picture
-            ' displays "25.00".
-            tPosX.Text = Format(TempSelectedObject.Position.X / picLabel.Width * 100, "##0.00")
-            tPosY.Text = Format(TempSelectedObject.Position.Y / picLabel.Height * 100, "##0.00")
-            tWidth.Text = Format(TempSelectedObject.size.Width / picLabel.Width * 100, "##0.00")
-            tHeight.Text = Format(TempSelectedObject.size.height / picLabel.Height * 100, "##0.00")
+            ' Shown as a percent of the label. For example, X 50 on a label 200 wide displays
+            ' "25.00".
+            tPosX.Text = Format(TempSelectedObject.Position.X / TempCurrentLabel.OriginalWidth * 100, "##0.00")
+            tPosY.Text = Format(TempSelectedObject.Position.Y / TempCurrentLabel.OriginalHeight * 100, "##0.00")
+            tWidth.Text = Format(TempSelectedObject.size.Width / TempCurrentLabel.OriginalWidth * 100, "##0.00")
+            tHeight.Text = Format(TempSelectedObject.size.height / TempCurrentLabel.OriginalHeight * 100, "##0.00")
             tAngle.Text = Format(TempSelectedObject.Angle, "##0.00")
             groupPlacement.Refresh()
             DrawCurrentLabel()

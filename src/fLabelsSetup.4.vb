@@ -280,17 +280,17 @@ Partial Public Class fLabelsSetup
     End Sub
 
     Private Sub tPosX_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tPosX.TextChanged
-        ' The entry is a percentage of the picture width. For example, 25 on a 400 pixel box gives
-        ' 100, converted to whole pixels.
+        ' The entry is a percentage of the label width. For example, 25 on a label 400 wide gives
+        ' 100, converted to whole label units.
         Dim TempValue As Single = Val(tPosX.Text) / 100
-        TempSelectedObject.Position = New Point(TempValue * picLabel.Width, TempSelectedObject.Position.Y)
+        TempSelectedObject.Position = New Point(TempValue * TempCurrentLabel.OriginalWidth, TempSelectedObject.Position.Y)
         DrawCurrentLabel()
     End Sub
 
     Private Sub tPosY_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tPosY.TextChanged
         Dim TempValue As Single = Val(tPosY.Text) / 100
-        ' This is the same percentage rule as X, applied to the picture height.
-        TempSelectedObject.Position = New Point(TempSelectedObject.Position.X, TempValue * picLabel.Height)
+        ' This is the same percentage rule as X, applied to the label height.
+        TempSelectedObject.Position = New Point(TempSelectedObject.Position.X, TempValue * TempCurrentLabel.OriginalHeight)
         DrawCurrentLabel()
     End Sub
 

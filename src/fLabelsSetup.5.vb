@@ -5,7 +5,7 @@ Partial Public Class fLabelsSetup
         Dim WidthInPixels As Integer
         Dim WidthInInches As Single = Val(tWidth.Text) / 100
         '1/3/2012 to reset the max on the corner radius
-        WidthInPixels = WidthInInches * picLabel.Width
+        WidthInPixels = WidthInInches * TempCurrentLabel.OriginalWidth
 
         ' The width is held at three times the corner radius plus 2 or more. A radius of 10 keeps
         ' it at 32 pixels or wider.
@@ -33,7 +33,7 @@ Partial Public Class fLabelsSetup
         Dim HeightInPixels As Integer
         Dim HeightInInches As Single = Val(tHeight.Text) / 100
         '1/3/2012 to reset the max on the corner radius
-        HeightInPixels = HeightInInches * picLabel.Height
+        HeightInPixels = HeightInInches * TempCurrentLabel.OriginalHeight
         ' The same floor applies to the height: three times the radius plus 2.
         If HeightInPixels < (TempSelectedObject.Radius * 3) + 2 Then
             'Not going to work like this..frustrating

@@ -136,11 +136,15 @@ Public Class LabelsSetupTests
         TempSetup.Close()
     End Sub
 
+    ''' <summary>
+    ''' At editor zoom 2 the placement fields still give a percentage of the label.
+    ''' </summary>
     <Fact>
     Public Sub PropertiesAreEditedWithinTheirLimitsAndCancelDropsThem()
         Dim TempText As New TextClass
         TempText.Value = "Text"
         Dim TempSetup As fLabelsSetup = OpenSetup(TempText, New RectangleClass, New CircleClass)
+        TempSetup.comboZoom.Text = "2"
         TempText = TempSetup.TempCurrentLabel.Shapes(1)
         Dim TempRect As RectangleClass = TempSetup.TempCurrentLabel.Shapes(2)
         Dim TempCircle As CircleClass = TempSetup.TempCurrentLabel.Shapes(3)
@@ -155,6 +159,9 @@ Public Class LabelsSetupTests
         Assert.Equal("Hello", TempText.Value)
         Assert.Equal(StringAlignment.Far, TempText.Alignment)
         Assert.Equal(New Point(100, 110), TempText.Position)
+        TempSetup.listShapes.SelectedIndex = 1
+        TempSetup.listShapes.SelectedIndex = 0
+        Assert.Equal({"25.00", "50.00"}, {TempSetup.tPosX.Text, TempSetup.tPosY.Text})
         ' Angles wrap into 0 to 360.
         TempSetup.tAngle.Text = "-30"
         Assert.Equal(330, TempText.Angle)
@@ -250,9 +257,12 @@ Public Class LabelsSetupTests
         TempSetup.Close()
     End Sub
 
+    ''' <summary>
+    ''' A text shape keeps its texture through the copies that OK and the next editor make.
+    ''' </summary>
     <Fact>
     Public Sub TexturesGoToTheLabelOrTheLockedShape()
-        Dim TempSetup As fLabelsSetup = OpenSetup(New CircleClass)
+        Dim TempSetup As fLabelsSetup = OpenSetup(New TextClass)
         Dim TempLabel As LabelClass = TempSetup.TempCurrentLabel
         Answer(Sub() TempSetup.bBackSetup.PerformClick(), Sub(TempForm)
                                                               Dim TempBack As fBackSetup = TempForm
@@ -266,6 +276,11 @@ Public Class LabelsSetupTests
         CallPrivate(TempSetup, "picBackTemplate_Click", TempSetup.flowBackTemplates.Controls(0), EventArgs.Empty)
         Assert.Same(Prg.BackgroundTemplates(0), TempLabel.Shapes(1).Background)
         Assert.Same(Prg.BackgroundTemplates(1), TempLabel.Background)
+        TempSetup.OK_Button.PerformClick()
+
+        TempSetup = New fLabelsSetup
+        TempSetup.Show()
+        Assert.Equal(Color.White.ToArgb, TempSetup.TempCurrentLabel.Shapes(1).Background.Gradient.StartColor.ToArgb)
         TempSetup.Close()
     End Sub
 
