@@ -708,8 +708,8 @@ Public Class fMain
             General.SaveFormPosition(Me, False)
             ' A non-numeric start value is saved as 0.
             Prg.DefaultStartUPC = Val(striptUpcStart.Text)
-            Prg.DefaultCRC = mShowUPCCRC.Checked
-            Prg.DefaultLeadingZeros = mShowUPCLeading.Checked
+            Prg.DefaultCRC = Prg.ShowCRC
+            Prg.DefaultLeadingZeros = Prg.ShowLeadingZeros
             Prg.SaveProgramSettings()
         Else
             e.Cancel = True

@@ -317,6 +317,11 @@ Public Class MainWindowTests
         Assert.NotSame(TempImage, TempMain.picPage.Image)
         TempMain.mShowUPCLeading.PerformClick()
         Assert.False(Prg.ShowLeadingZeros)
+
+        AnswerMessage(Sub() TempMain.mExit.PerformClick(), DialogResult.Yes)
+        Dim TempLines() As String = IO.File.ReadAllLines(Application.StartupPath & "/PLM2 Settings.txt")
+        Assert.Equal("False", TempLines(Array.IndexOf(TempLines, "[DefaultCRC]") + 1))
+        Assert.Equal("False", TempLines(Array.IndexOf(TempLines, "[DefaultLeadingZeros]") + 1))
     End Sub
 
     <Fact>
