@@ -307,7 +307,8 @@ Public Class fMain
     ''' <summary>
     ''' PrintPage handler. The current page is drawn with True into the paper, turned for
     ''' landscape, less its margins (ev.MarginBounds on Windows; Mono takes the margins off the
-    ''' upright paper), where the screen drawing passes False. HasMorePages is never set, so one page is printed.
+    ''' upright paper), where the screen drawing passes False. HasMorePages is never set, so one
+    ''' page is printed.
     ''' </summary>
     Private Sub PrintPagePreview(ByVal sender As Object, ByVal ev As System.Drawing.Printing.PrintPageEventArgs)
         Dim TempGraphic As Graphics = ev.Graphics
