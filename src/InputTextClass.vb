@@ -19,7 +19,8 @@ Public Class InputTextClass
         Return TempUPCText
     End Function
     ''' <summary>
-    ''' Border, Font and Fill are shared with the copy by reference. The gradient gets its own object.
+    ''' Border, Font and Fill are shared with the copy by reference. The gradient gets its own
+    ''' object.
     ''' </summary>
     Public Sub CopyTo(ByRef TempObject As InputTextClass)
         TempObject.Angle = Angle

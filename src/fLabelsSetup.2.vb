@@ -187,8 +187,8 @@ Partial Public Class fLabelsSetup
                 groupFont.Visible = False
             End If
             groupPlacement.Visible = True
-            ' Placement is shown as a percentage of the label at every zoom, e.g. X 50 on a label 400
-            ' wide shows 12.50.
+            ' Placement is shown as a percentage of the label at every zoom, e.g. X 50 on a label
+            ' 400 wide shows 12.50.
             tPosX.Text = Format(TempSelectedObject.Position.X / TempCurrentLabel.OriginalWidth * 100, "##0.00")
             tPosY.Text = Format(TempSelectedObject.Position.Y / TempCurrentLabel.OriginalHeight * 100, "##0.00")
             tWidth.Text = Format(TempSelectedObject.size.Width / TempCurrentLabel.OriginalWidth * 100, "##0.00")
