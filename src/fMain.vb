@@ -1267,6 +1267,8 @@ Public Class fMain
 
             picPage.Width = TempPicPageWidth * TempZoom
             picPage.Height = (TempCurrentDocument.PageSettings.PaperSize.Height / TempCurrentDocument.PageSettings.PaperSize.Width) * picPage.Width
+            ' Landscape swaps the two, as in ApplyPageTemplate.
+            If TempCurrentDocument.PageSettings.Landscape Then picPage.Size = New Size(picPage.Height, picPage.Width)
 
             DrawPage()
 
@@ -1282,6 +1284,7 @@ Public Class fMain
     Private Sub comboZoom_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles comboZoom.SelectedIndexChanged
         picPage.Width = TempPicPageWidth * Val(comboZoom.SelectedItem)
         picPage.Height = (TempCurrentDocument.PageSettings.PaperSize.Height / TempCurrentDocument.PageSettings.PaperSize.Width) * picPage.Width
+        If TempCurrentDocument.PageSettings.Landscape Then picPage.Size = New Size(picPage.Height, picPage.Width)
 
         DrawPage()
 

@@ -270,7 +270,8 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' A typed zoom is clamped to 0.25 to 5 and scales the page's first width.
+    ''' A typed zoom is clamped to 0.25 to 5 and scales the page's first width, turned on a
+    ''' landscape page.
     ''' </summary>
     <Fact>
     Public Sub TypedZoomIsClamped()
@@ -285,6 +286,15 @@ Public Class MainWindowTests
 
         TempMain.comboZoom.SelectedItem = "2.00"
         Assert.Equal(TempWidth * 2, TempMain.picPage.Width)
+
+        ' A landscape page stays wider than tall: its height is the zoomed first width.
+        GetPrivate(TempMain, "TempCurrentDocument").PageSettings.Landscape = True
+        TempMain.comboZoom.SelectedItem = "0.50"
+        Assert.Equal(CInt(TempWidth / 2), TempMain.picPage.Height)
+        Assert.True(TempMain.picPage.Width > TempMain.picPage.Height)
+        TempMain.comboZoom.Text = "1.5"
+        CallPrivate(TempMain, "comboZoom_KeyPress", TempMain.comboZoom, New KeyPressEventArgs(vbCr))
+        Assert.Equal(CInt(TempWidth * 1.5), TempMain.picPage.Height)
     End Sub
 
     ''' <summary>
