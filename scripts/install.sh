@@ -9,8 +9,9 @@
 #   xdotool     answers MsgBox/InputBox in tests  imagemagick  the real /usr/bin/convert
 #   cups, printer-driver-cups-pdf  the printer "PDF" (scripts/start-printer.sh)
 #   poppler-utils  pdftoppm for printed PDFs      fonts-liberation  "Arial" (Liberation Sans)
+#   xdg-utils, dillo  xdg-open and the desktop's browser, for the manual and the web pages
 set -e
-TempPackages="mono-devel libgdiplus xvfb xauth xdotool imagemagick cups printer-driver-cups-pdf poppler-utils fonts-liberation"
+TempPackages="mono-devel libgdiplus xvfb xauth xdotool imagemagick cups printer-driver-cups-pdf poppler-utils fonts-liberation xdg-utils dillo"
 TempMissing=""
 for TempPackage in $TempPackages; do
     dpkg -s "$TempPackage" 2>/dev/null | grep -q "^Status: install ok installed" || TempMissing="$TempMissing $TempPackage"

@@ -175,4 +175,16 @@ Partial Public Class GeneralClass
         If TempSettings.Landscape Then Return New Rectangle(0, 0, TempSettings.PaperSize.Height, TempSettings.PaperSize.Width)
         Return New Rectangle(0, 0, TempSettings.PaperSize.Width, TempSettings.PaperSize.Height)
     End Function
+
+    ''' <summary>
+    ''' Opens a file or web address with the desktop's program for it. Mono's shell execute opens
+    ''' neither, so off Windows the desktop's own opener xdg-open gets it, with "/" in a path.
+    ''' </summary>
+    Public Sub OpenWithDesktop(ByVal TempTarget As String)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+            Process.Start(New ProcessStartInfo(TempTarget))
+        Else
+            Process.Start("xdg-open", """" & TempTarget.Replace("\", "/") & """")
+        End If
+    End Sub
 End Class

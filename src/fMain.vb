@@ -886,9 +886,8 @@ Public Class fMain
                 Dim TempOrderUrl As String = TempWeb.Web.Document.GetElementById("OrderURL").InnerText
 
                 If Not TempUrl = "" AndAlso IsWebUrl(TempOrderUrl) Then
-                    Dim TempInfo As New ProcessStartInfo(TempOrderUrl)
                     ' Only absolute http or https addresses are opened.
-                    Process.Start(TempInfo)
+                    General.OpenWithDesktop(TempOrderUrl)
                 Else
                     MsgBox("Error when trying to access order site." & ChrW(13) & ChrW(10) & "Please visit software.zenmevel.com for ordering informations.")
                 End If
@@ -926,8 +925,7 @@ Public Class fMain
     End Sub
 
     Private Sub mInfoHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mInfoHelp.Click
-        Dim TempInfo As New ProcessStartInfo(Prg.HelpIndex)
-        Process.Start(TempInfo)
+        General.OpenWithDesktop(Prg.HelpIndex)
     End Sub
 
     Private Sub mInfoCheckUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mInfoCheckUpdate.Click
@@ -958,8 +956,7 @@ Public Class fMain
                     If Prg.CompareVersion(Application.ProductVersion, TempVersion) < 0 Then
                         If Not TempUrl = "" AndAlso IsWebUrl(TempUrl) Then
                             If MsgBox("An update version is available. Do you wish to get the update or get more informations on the update?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                                Dim TempInfo As New ProcessStartInfo(TempUrl)
-                                Process.Start(TempInfo)
+                                General.OpenWithDesktop(TempUrl)
                             End If
                         Else
                             MsgBox("Update available. Error when trying to access update." & ChrW(13) & ChrW(10) & "Please visit software.zenmevel.com for update informations.")

@@ -344,8 +344,15 @@ Public Class MainWindowTests
         Assert.Contains("Version " & GetType(fMain).Assembly.GetName.Version.ToString, TempText)
     End Sub
 
+    ''' <summary>
+    ''' Info > Manual hands Help/index.html beside the starting program (here the test host) to
+    ''' the desktop's opener; the manual ships next to PowerLabelMaker.exe.
+    ''' </summary>
     <Fact>
-    Public Sub ManualShipsNextToTheProgram()
+    Public Sub ManualOpensInTheDesktopsBrowser()
+        FakeOpener()
+        TempMain.mInfoHelp.PerformClick()
+        Assert.Equal(Application.StartupPath & "/Help/index.html", Opened())
         Assert.True(IO.File.Exists(AppDomain.CurrentDomain.BaseDirectory & "/Help/index.html"))
     End Sub
 End Class

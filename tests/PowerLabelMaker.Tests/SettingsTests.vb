@@ -44,7 +44,8 @@ Public Class SettingsTests
 
     ''' <summary>
     ''' Check for update and Online store read PLM.txt from the update-site stub, which the
-    ''' standard http_proxy setting puts in place of the site's host.
+    ''' standard http_proxy setting puts in place of the site's host, and hand the update and order
+    ''' pages to the desktop's browser.
     ''' </summary>
     <Fact>
     Public Sub UpdateCheckReadsTheSite()
@@ -58,11 +59,14 @@ Public Class SettingsTests
         Dim TempPort As Integer = UpdateSite.UpdateSiteServer.Start(0, TempSite)
         Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & TempPort)
 
-        Assert.StartsWith("An update version is available", AnswerMessage(Sub() TempMain.mInfoCheckUpdate.PerformClick(), DialogResult.No))
+        FakeOpener()
+        Assert.StartsWith("An update version is available", AnswerMessage(Sub() TempMain.mInfoCheckUpdate.PerformClick(), DialogResult.Yes))
+        Assert.Equal("http://software.zenmevel.com/PLM/update.html", Opened())
         WriteSite(TempSite, GetType(fMain).Assembly.GetName.Version.ToString)
         Assert.Equal("No update available.", AnswerMessage(Sub() TempMain.mInfoCheckUpdate.PerformClick(), DialogResult.OK))
-        ' The order address is read; only the hand-off to a browser fails on this machine.
-        Assert.StartsWith("Error when trying to access order site.", AnswerMessage(Sub() TempMain.mOrder.PerformClick(), DialogResult.OK))
+        ' The order address goes to the desktop's browser without a message.
+        Assert.Equal("", AnswerMessage(Sub() TempMain.mOrder.PerformClick(), DialogResult.OK))
+        Assert.Equal("http://software.zenmevel.com/PLM/order.html", Opened())
 
         UpdateSite.UpdateSiteServer.Stop()
         Assert.StartsWith("Could not connect", AnswerMessage(Sub() TempMain.mInfoCheckUpdate.PerformClick(), DialogResult.OK))

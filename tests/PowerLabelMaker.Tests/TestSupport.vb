@@ -91,6 +91,30 @@ Public Module TestSupport
     End Function
 
     ''' <summary>
+    ''' Puts an xdg-open of the test's own first on PATH: it opens no browser, it writes down what
+    ''' it was given, which Opened waits for and gives back.
+    ''' </summary>
+    Public Sub FakeOpener()
+        IO.Directory.CreateDirectory(TestFolder & "bin")
+        IO.File.WriteAllText(TestFolder & "bin/xdg-open", "#!/bin/sh" & vbLf & "echo ""$1"" > " & TestFolder & "opening.txt && mv " & TestFolder & "opening.txt " & TestFolder & "opened.txt" & vbLf)
+        Process.Start("chmod", "+x " & TestFolder & "bin/xdg-open").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", TestFolder & "bin:" & Environment.GetEnvironmentVariable("PATH"))
+    End Sub
+
+    Public Function Opened() As String
+        Dim TempText As String = ""
+        For TempCount As Integer = 1 To 100
+            If IO.File.Exists(TestFolder & "opened.txt") Then
+                TempText = IO.File.ReadAllText(TestFolder & "opened.txt").Trim
+                IO.File.Delete(TestFolder & "opened.txt")
+                Exit For
+            End If
+            Threading.Thread.Sleep(100)
+        Next
+        Return TempText
+    End Function
+
+    ''' <summary>
     ''' Calls a private member of a form or class, such as a handler, as the program calls it.
     ''' </summary>
     Public Function CallPrivate(ByVal TempObject As Object, ByVal TempName As String, ParamArray TempArgs() As Object) As Object
