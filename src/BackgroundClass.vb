@@ -11,6 +11,7 @@ Public Class BackgroundClass
         End Get
         Set(ByVal value As String)
             _PictureFile = value
+            If Not IsNothing(BackImage) Then BackImage.Dispose()
             BackImage = Nothing
             Try
                 If PictureFile <> "" Then
@@ -38,10 +39,11 @@ Public Class BackgroundClass
 
 
     Public Sub CopyTo(ByRef TempBackground As BackgroundClass)
-        ' The setter reloads the file, but the next line replaces that bitmap with this instance's
-        ' image, so both objects share one Image and disposing either disposes it for both.
+        ' The setter reloads the file, but the next lines replace that bitmap with a copy of this
+        ' instance's image, so each object disposes only its own Image.
         TempBackground.PictureFile = _PictureFile
-        TempBackground.BackImage = BackImage
+        If Not IsNothing(TempBackground.BackImage) Then TempBackground.BackImage.Dispose()
+        TempBackground.BackImage = If(IsNothing(BackImage), Nothing, BackImage.Clone)
         Gradient.CopyTo(TempBackground.Gradient)
     End Sub
 

@@ -10,13 +10,12 @@ Public Class CircleClass
         Return TempCircle
     End Function
     ''' <summary>
-    ''' Border and Fill are assigned by reference, so the copy shares the same Pen and Brush, and
-    ''' disposing either shape disposes the shared Pen. The gradient gets a new object, so gradient
-    ''' edits stay separate.
+    ''' The copy gets its own Pen, so disposing either shape leaves the other's intact, and shares
+    ''' the Brush by reference. The gradient gets a new object, so gradient edits stay separate.
     ''' </summary>
     Public Sub CopyTo(ByRef TempObject As CircleClass)
         TempObject.Angle = Angle
-        TempObject.Border = Border
+        TempObject.Border = Border.Clone
         TempObject.Fill = Fill
         TempObject.FillAngle = FillAngle
         TempObject.Name = Name
@@ -54,6 +53,7 @@ Public Class CircleClass
         TempPosition = New Rectangle(Position.X - Size.Width / 2.0, Position.Y - Size.Height / 2.0, Size.Width, Size.Height)
         g.FillEllipse(TempFill, TempPosition)
         If Border.Width > 0 Then g.DrawEllipse(Border, TempPositionPen)
+        TempFill.Dispose()
         ' Restores the state saved before the transforms so later drawing is not rotated.
         g.Restore(TempTransformMatrix)
     End Sub

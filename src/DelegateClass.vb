@@ -90,7 +90,7 @@ Public Class DelegateClass
     Public Delegate Sub Delegate_UpdateObject(ByRef TempObject As Object, ByVal TempProperty As String, ByVal TempValue As Object)
     Public Delegate Sub Delegate_ListItemsAddString(ByRef TempList As Object, ByRef TempItem As String, ByVal TempRepositionToLastItem As Boolean)
     Public Delegate Sub Delegate_ListItemsAddList(ByRef TempList As Object, ByRef TempItems As List(Of String), ByVal TempRepositionToLastItem As Boolean)
-    Public Delegate Sub Delegate_GetPropertyValue(ByRef TempObject As Object, ByVal TempPropertyName As String)
+    Public Delegate Function Delegate_GetPropertyValue(ByRef TempObject As Object, ByVal TempPropertyName As String) As Object
 
 
 End Class

@@ -180,14 +180,14 @@ Public Class DocumentClass
         TempList.Add(_Rows.ToString)
 
         TempList.Add("[ColumnSpacing]")
-        TempList.Add(ColumnSpacing.ToString)
+        TempList.Add(ColumnSpacing.ToString(Globalization.CultureInfo.InvariantCulture))
         TempList.Add("[RowSpacing]")
-        TempList.Add(RowSpacing.ToString)
+        TempList.Add(RowSpacing.ToString(Globalization.CultureInfo.InvariantCulture))
 
         TempList.Add("[LabelWidth]") 'Backwards compatibility with PLM 1.0.0.x
-        TempList.Add(LabelWidth.ToString)
+        TempList.Add(LabelWidth.ToString(Globalization.CultureInfo.InvariantCulture))
         TempList.Add("[LabelHeight]") 'Backwards compatibility with PLM 1.0.0.x
-        TempList.Add(LabelHeight.ToString)
+        TempList.Add(LabelHeight.ToString(Globalization.CultureInfo.InvariantCulture))
 
         TempList.Add("[Margins]")
         ' The trailing comma gives five fields on split. For "10,20,10,20," the loader uses only

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Base for all shapes. Dispose releases Font, Background and Border, which clones may share.
+''' Base for all shapes. Dispose releases Font, Background and Border; a clone has its own of each.
 ''' </summary>
 Public Class GeneralShapeClass
     Implements IDisposable
@@ -36,25 +36,25 @@ Public Class GeneralShapeClass
             TempList.Add("[FontName]")
             TempList.Add(Font.Name.ToString)
             TempList.Add("[FontSize]")
-            TempList.Add(Font.Size.ToString)
+            TempList.Add(Font.Size.ToString(Globalization.CultureInfo.InvariantCulture))
             TempList.Add("[FontAlignment]")
             TempList.Add(Alignment.ToString)
             TempList.Add("[EndFont]")
         Else
             TempList.Add("[BorderWidth]")
-            TempList.Add(Border.Width.ToString)
+            TempList.Add(Border.Width.ToString(Globalization.CultureInfo.InvariantCulture))
             TempList.Add("[BorderColor]")
             TempList.Add(General.GetColorString(Border.Color, "A,R,G,B"))
         End If
         TempList.Add("[Value]")
         TempList.Add(Value)
         TempList.Add("[Radius]")
-        TempList.Add(Radius.ToString)
+        TempList.Add(Radius.ToString(Globalization.CultureInfo.InvariantCulture))
         TempList.Add("[Angle]")
-        TempList.Add(Angle.ToString)
+        TempList.Add(Angle.ToString(Globalization.CultureInfo.InvariantCulture))
         Background.SaveToList(TempList)
         TempList.Add("[FillAngle]")
-        TempList.Add(FillAngle.ToString)
+        TempList.Add(FillAngle.ToString(Globalization.CultureInfo.InvariantCulture))
         TempList.Add("[EndShape]")
     End Sub
     ''' <summary>

@@ -52,11 +52,11 @@ Public Class GradientClass
         TempList.Add("[EndColor]")
         TempList.Add(EndColor.ToArgb.ToString)
         TempList.Add("[Transparency1]")
-        TempList.Add(Transparency1.ToString)
+        TempList.Add(Transparency1.ToString(Globalization.CultureInfo.InvariantCulture))
         TempList.Add("[Transparency2]")
-        TempList.Add(Transparency2.ToString)
+        TempList.Add(Transparency2.ToString(Globalization.CultureInfo.InvariantCulture))
         TempList.Add("[Angle]")
-        TempList.Add(Angle.ToString)
+        TempList.Add(Angle.ToString(Globalization.CultureInfo.InvariantCulture))
         TempList.Add("[EndGradient]")
     End Sub
 

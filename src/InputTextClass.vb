@@ -19,12 +19,12 @@ Public Class InputTextClass
         Return TempUPCText
     End Function
     ''' <summary>
-    ''' Border, Font and Fill are shared with the copy by reference. The gradient gets its own
+    ''' The copy gets its own Border and Font and shares Fill by reference. The gradient gets its own
     ''' object.
     ''' </summary>
     Public Sub CopyTo(ByRef TempObject As InputTextClass)
         TempObject.Angle = Angle
-        TempObject.Border = Border
+        TempObject.Border = Border.Clone
         TempObject.Fill = Fill
         TempObject.FillAngle = FillAngle
         TempObject.Name = Name
@@ -32,7 +32,7 @@ Public Class InputTextClass
         TempObject.Radius = Radius
         TempObject.Size = Size
         TempObject.Value = Value
-        TempObject.Font = Font
+        TempObject.Font = Font.Clone
         TempObject.Alignment = Alignment
         TempObject.Background.Gradient = New GradientClass
         Background.Gradient.CopyTo(TempObject.Background.Gradient)
@@ -74,6 +74,7 @@ Public Class InputTextClass
         g.TranslateTransform(Position.X, Position.Y, MatrixOrder.Append)
         g.ScaleTransform(TempScaleX, TempScaleY, MatrixOrder.Append)
         g.DrawRectangle(Border, TempPosition)
+        TempStringFormat.Dispose()
         ' Restores the first saved state, which also discards the inner one.
         g.Restore(TempTransformMatrix)
     End Sub
@@ -87,7 +88,9 @@ Public Class InputTextClass
         Dim TempPositionPen As New Rectangle(Position.X - LineWidthRadius, Position.Y - LineWidthRadius, 2 * LineWidthRadius, 2 * LineWidthRadius)
         Dim TempPosition As Rectangle = New Rectangle(Position.X - Radius, Position.Y - Radius, 2 * Radius, 2 * Radius)
         Dim TempTransformMatrix As GraphicsState = g.Save
-        Dim TempTextSize As SizeF = g.MeasureString(Value, New Font("Arial", 20))
+        Dim TempMeasureFont As New Font("Arial", 20)
+        Dim TempTextSize As SizeF = g.MeasureString(Value, TempMeasureFont)
+        TempMeasureFont.Dispose()
         Dim TempWidth As Single = TempTextSize.Width
         Dim TempHeight As Single = TempTextSize.Height
         Dim TempStringFormat As New StringFormat()
@@ -106,6 +109,7 @@ Public Class InputTextClass
         g.ScaleTransform(TempScaleX, TempScaleY, MatrixOrder.Append)
         DrawFocusReturnValue = New Point(TempPosition.X + TempPosition.Width / 2, TempPosition.Y + TempPosition.Height / 2)
         g.Restore(TempTransformMatrix)
+        TempStringFormat.Dispose()
         Return DrawFocusReturnValue
     End Function
 End Class

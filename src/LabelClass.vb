@@ -102,7 +102,7 @@ Public Class LabelClass
         TempList.Add("[Size]")
         TempList.Add(Size.Width.ToString & "," & Size.Height.ToString)
         TempList.Add("[Ratio]")
-        TempList.Add(Ratio.ToString)
+        TempList.Add(Ratio.ToString(Globalization.CultureInfo.InvariantCulture))
         TempList.Add("[OriginalSize]")
         TempList.Add(OriginalWidth.ToString & "," & OriginalHeight.ToString)
         TempList.Add("[Visible]")
@@ -240,6 +240,9 @@ Public Class LabelClass
         ' The rendered image is placed at Position inside a bitmap of the same size, so any part
         ' pushed past the edge is cut off.
         Temp.DrawImage(TempBitmap, Position.X, Position.Y, Size.Width, Size.Height)
+        Temp.Dispose()
+        TempBitmap.Dispose()
+        If Not IsNothing(TempPictureBox.Image) Then TempPictureBox.Image.Dispose()
         TempPictureBox.Image = TempBitmap2
 
     End Sub
@@ -293,22 +296,23 @@ Public Class LabelClass
                 SelectedObjectShapes("WidthHeight").Position = New Point((DrawObjectCenter.Position.X * XRatio) + 14, (DrawObjectCenter.Position.Y * YRatio) - 16)
                 SelectedObjectShapes("WidthHeight").DrawShape(Temp, 1, 1)
             End If
-
-            ' Restores the requested size for the final DrawImage. The division is exact because
-            ' the same factor multiplied it.
-            If TempHighRes = True Then
-                TempWidth /= HiresFactor
-                TempHeight /= HiresFactor
-            Else
-                TempWidth /= TempLowResScale
-                TempHeight /= TempLowResScale
-            End If
         Else
             Temp.FillRectangle(Brushes.White, -1, -1, TempWidth + 1, TempHeight + 1)
+        End If
+
+        ' Restores the requested size for the final DrawImage. The division is exact because
+        ' the same factor multiplied it.
+        If TempHighRes = True Then
+            TempWidth /= HiresFactor
+            TempHeight /= HiresFactor
+        Else
+            TempWidth /= TempLowResScale
+            TempHeight /= TempLowResScale
         End If
         Temp.DrawString(ModGeneral.General.Decrypt("2356", "lŒ=û*hå™4y²ºŽÐ6" & Chr(16)), New Font("Arial", 12), Brushes.Black, 0, 0)
         i.DrawImage(TempBitmap, TempX1, TempY1, TempWidth, TempHeight)
         Temp.Dispose()
+        TempBitmap.Dispose()
     End Sub
     ''' <summary>
     ''' The arguments are fractions of the label. For example, 0.25 with OriginalWidth 800 gives X

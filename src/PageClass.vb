@@ -34,7 +34,7 @@ Public Class PageClass
         TempObject.Labels.Clear()
         Dim TempLabel As LabelClass
         For Each TempLabel In Labels
-            TempObject.Labels.Add(TempLabel.Clone)
+            TempObject.Labels.Add(TempLabel.Clone, TempLabel.Key)
         Next
     End Sub
 
@@ -92,9 +92,9 @@ Public Class PageClass
         TempList.Add("[Rows]")
         TempList.Add(Rows.ToString)
         TempList.Add("[ColumnSpacing]")
-        TempList.Add(ColumnSpacing.ToString)
+        TempList.Add(ColumnSpacing.ToString(Globalization.CultureInfo.InvariantCulture))
         TempList.Add("[RowSpacing]")
-        TempList.Add(RowSpacing.ToString)
+        TempList.Add(RowSpacing.ToString(Globalization.CultureInfo.InvariantCulture))
         Dim TempLabel As String
         Dim CIdx As Integer
         Dim RIdx As Integer
@@ -204,6 +204,8 @@ Public Class PageClass
         TempPoint = New Point(TempDrawRectangle.Width / 2 + TempDrawRectangle.Left,
                               TempDrawRectangle.Height / 2 + TempDrawRectangle.Top + 12)
         g.DrawString(TempString, TempFont, Brushes.Black, TempPoint, TempStringFormat)
+        TempFont.Dispose()
+        TempStringFormat.Dispose()
         TempFont = New Font("Arial", 8)
         Dim TempX, TempY As Decimal
 
@@ -294,6 +296,7 @@ Public Class PageClass
         ' Restoring first makes the next rotation start from the unrotated frame instead of adding
         ' to 270.
         g.Restore(TempGraphicsState)
+        TempGraphicsState = g.Save()
         ' Here a point (x, y) lands at (W - y, x), where W is the rectangle width, so the marks
         ' measure in from the right edge.
         g.RotateTransform(90)
@@ -325,6 +328,7 @@ Public Class PageClass
         g.DrawString("Right margin", TempFont, Brushes.Black, New Point(TempX + 175, TempDrawRectangle.Top + 100 + 8))
 
         g.Restore(TempGraphicsState)
+        TempFont.Dispose()
     End Sub
 
     ''' <summary>

@@ -117,7 +117,7 @@ Public Class ProgramClass
         TempList.Add("[PrinterSettingsFileName]")
         TempList.Add(PrinterSettingsFileName)
         TempList.Add("[DefaultZoom]")
-        TempList.Add(DefaultZoom.ToString)
+        TempList.Add(DefaultZoom.ToString(Globalization.CultureInfo.InvariantCulture))
         TempList.Add("[DefaultStartUPC]")
         TempList.Add(DefaultStartUPC.ToString)
         TempList.Add("[DefaultLeadingZeros]")

@@ -1,7 +1,8 @@
 Imports System.Drawing.Drawing2D
 ''' <summary>
-''' Rectangle with optional rounded corners. Unlike the circle, Position is the top-left corner
-''' here.
+''' Rectangle with optional rounded corners. Its path starts at Position as the top-left corner,
+''' and the transform in DrawShape moves its centre back onto Position, so, like the circle, it is
+''' drawn centred there.
 ''' </summary>
 Public Class RectangleClass
     Inherits GeneralShapeClass
@@ -14,11 +15,11 @@ Public Class RectangleClass
         Return TempRectangle
     End Function
     ''' <summary>
-    ''' Border and Fill are shared with the copy by reference. The gradient gets its own object.
+    ''' The copy gets its own Border and shares Fill by reference. The gradient gets its own object.
     ''' </summary>
     Public Sub CopyTo(ByRef TempObject As RectangleClass)
         TempObject.Angle = Angle
-        TempObject.Border = Border
+        TempObject.Border = Border.Clone
         TempObject.Fill = Fill
         TempObject.FillAngle = FillAngle
         TempObject.Name = Name
@@ -65,6 +66,7 @@ Public Class RectangleClass
             Dim path As GraphicsPath = MakePath(Radius - Offset, TempPositionPen)
             g.FillPath(Fill, path)
             If Border.Width > 0 Then
+                path.Dispose()
                 path = MakePath(Radius, TempPosition, Border.Width / 2)
                 g.DrawPath(Border, path)
             End If
@@ -83,6 +85,7 @@ Public Class RectangleClass
             Dim path As GraphicsPath = MakeRectangle(Radius - Offset, TempPositionPen)
             g.FillPath(Fill, path)
             If Border.Width > 0 Then
+                path.Dispose()
                 path = MakeRectangle(Radius, TempPosition, Border.Width / 2)
                 g.DrawPath(Border, path)
             End If

@@ -33,7 +33,7 @@ Public Class TextClass
 
         If 1 = 1 Then
             TempObject.Angle = Me.Angle
-            TempObject.Border = Me.Border
+            TempObject.Border = Me.Border.Clone
             TempObject.Fill = Me.Fill
             TempObject.FillAngle = Me.FillAngle
             TempObject.Name = Me.Name
@@ -41,7 +41,7 @@ Public Class TextClass
             TempObject.Radius = Me.Radius
             TempObject.Size = Me.Size
             TempObject.Value = Me.Value
-            TempObject.Font = Me.Font
+            TempObject.Font = Me.Font.Clone
             TempObject.Alignment = Me.Alignment
             TempObject.Background.Gradient = New GradientClass
             Me.Background.Gradient.CopyTo(TempObject.Background.Gradient)
@@ -104,6 +104,8 @@ Public Class TextClass
         Dim Brush As New Drawing2D.LinearGradientBrush(TextRectBasic, transColor1, transColor2, Me.Background.Gradient.Angle)
 
         g.DrawString(Me.Value, Me.Font, Brush, TextRectBasic, CenterFormat)
+        Brush.Dispose()
+        CenterFormat.Dispose()
 
         ' Restoring the first saved state also drops StateObject, so every transform above is
         ' undone.
@@ -152,6 +154,7 @@ Public Class TextClass
         g.ScaleTransform(TempScaleX, TempScaleY, Drawing2D.MatrixOrder.Append)
 
         g.DrawRectangle(Me.Border, TextRect)
+        CenterFormat.Dispose()
 
         g.Restore(prevState)
 

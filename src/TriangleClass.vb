@@ -29,7 +29,7 @@ Public Class TriangleClass
 
         If 1 = 1 Then
             TempObject.Angle = Me.Angle
-            TempObject.Border = Me.Border
+            TempObject.Border = Me.Border.Clone
             TempObject.Fill = Me.Fill
             TempObject.FillAngle = Me.FillAngle
             TempObject.Name = Me.Name
@@ -85,6 +85,7 @@ Public Class TriangleClass
                     g.FillPath(Me.Fill, RoundRect)
 
                     'Draw the border
+                    RoundRect.Dispose()
                     RoundRect = MakePath(Me.Radius, FillRect, Me.Border.Width / 2)
                     g.DrawPath(Me.Border, RoundRect)
                     RoundRect.Dispose()
@@ -124,8 +125,8 @@ Public Class TriangleClass
         Path.AddLine(TempPosition.X + RectRadius, TempPosition.Y, TempPosition.X + TempPosition.Width - RectRadius * 2, TempPosition.Y)
         Path.AddArc(TempPosition.X + TempPosition.Width - RectRadius * 2, TempPosition.Y, RectRadius * 2, RectRadius * 2, 270, 120)
         Dim TempOffset As Single = TempPosition.Width / 2.0
-        Path.AddArc(TempPosition.X + TempOffset - RectRadius, TempPosition.Y + TempPosition.Height - RectRadius * 2, RectRadius * 2, RectRadius * 2, 45, 120)
-        Path.AddArc(TempPosition.X, TempPosition.Y, RectRadius * 2, RectRadius * 2, 160, 120)
+        Path.AddArc(TempPosition.X + TempOffset - RectRadius, TempPosition.Y + TempPosition.Height - RectRadius * 2, RectRadius * 2, RectRadius * 2, 30, 120)
+        Path.AddArc(TempPosition.X, TempPosition.Y, RectRadius * 2, RectRadius * 2, 150, 120)
 
         Return Path
 

@@ -29,7 +29,7 @@ Public Class UPCClass
 
         If 1 = 1 Then
             TempObject.Angle = Me.Angle
-            TempObject.Border = Me.Border
+            TempObject.Border = Me.Border.Clone
             TempObject.Fill = Me.Fill
             TempObject.FillAngle = Me.FillAngle
             TempObject.Name = Me.Name
@@ -106,6 +106,10 @@ Public Class UPCClass
         g.DrawImage(UPCBitmap, BitmapRect)
 
         g.Restore(StateObject)
+        g2.Dispose()
+        UPCBitmap.Dispose()
+        Black.Dispose()
+        White.Dispose()
 
     End Sub
 

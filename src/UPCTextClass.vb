@@ -30,7 +30,7 @@ Public Class UPCTextClass
 
         If 1 = 1 Then
             TempObject.Angle = Me.Angle
-            TempObject.Border = Me.Border
+            TempObject.Border = Me.Border.Clone
             TempObject.Fill = Me.Fill
             TempObject.FillAngle = Me.FillAngle
             TempObject.Name = Me.Name
@@ -38,7 +38,7 @@ Public Class UPCTextClass
             TempObject.Radius = Me.Radius
             TempObject.Size = Me.Size
             TempObject.Value = Me.Value
-            TempObject.Font = Me.Font
+            TempObject.Font = Me.Font.Clone
             TempObject.Alignment = Me.Alignment
             TempObject.Background.Gradient = New GradientClass
             Me.Background.Gradient.CopyTo(TempObject.Background.Gradient)
@@ -88,7 +88,9 @@ Public Class UPCTextClass
         PreferedFont = "Arial"
         PreferedFontSize = 20
 
-        Dim DefaultFontSize As SizeF = g.MeasureString(TempValue, New System.Drawing.Font(PreferedFont, PreferedFontSize))
+        Dim TempMeasureFont As New System.Drawing.Font(PreferedFont, PreferedFontSize)
+        Dim DefaultFontSize As SizeF = g.MeasureString(TempValue, TempMeasureFont)
+        TempMeasureFont.Dispose()
         DefaultFontSizeWidth = DefaultFontSize.Width
         DefaultFontSizeHeight = DefaultFontSize.Height
 
@@ -132,6 +134,8 @@ Public Class UPCTextClass
         ' Only the trimmed copy is drawn; Value keeps every digit, so each draw trims again from
         ' the full number.
         g.DrawString(TempValue, Me.Font, Brush, TextRectBasic, CenterFormat)
+        Brush.Dispose()
+        CenterFormat.Dispose()
 
         ' Restoring the first saved state also drops StateObject.
         g.Restore(prevState)
@@ -176,6 +180,7 @@ Public Class UPCTextClass
         g.ScaleTransform(TempScaleX, TempScaleY, Drawing2D.MatrixOrder.Append)
 
         g.DrawRectangle(Me.Border, TextRect)
+        CenterFormat.Dispose()
 
         g.Restore(prevState)
 

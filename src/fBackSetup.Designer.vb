@@ -8,9 +8,8 @@ Partial Class fBackSetup
         Try
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
-
-                If TempCurrentBack IsNot Nothing Then TempCurrentBack.Dispose()
             End If
+            If disposing AndAlso TempCurrentBack IsNot Nothing Then TempCurrentBack.Dispose()
         Finally
             MyBase.Dispose(disposing)
         End Try

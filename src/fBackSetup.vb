@@ -80,8 +80,12 @@ Public Class fBackSetup
     Private Sub ShowButtonsColors()
         If Not IsNothing(TempCurrentBack) Then
             ' The swatch keeps the size of the button's existing image.
+            Dim TempOldImage1 As Image = bColor1.Image
+            Dim TempOldImage2 As Image = bColor2.Image
             bColor1.Image = General.FillRectangle(TempCurrentBack.Gradient.StartColor, New Rectangle(0, 0, bColor1.Image.Width, bColor1.Image.Height))
             bColor2.Image = General.FillRectangle(TempCurrentBack.Gradient.EndColor, New Rectangle(0, 0, bColor2.Image.Width, bColor2.Image.Height))
+            TempOldImage1.Dispose()
+            TempOldImage2.Dispose()
 
             DrawBackColor()
         End If

@@ -210,7 +210,9 @@ Partial Public Class fLabelsSetup
             ' already be set.
             Dim BMP As New Bitmap(picLabel.Image)
             Dim G As Graphics = Graphics.FromImage(BMP)
-            Dim SizeF As SizeF = G.MeasureString("Text", New Font("Arial", 20))
+            Dim TempMeasureFont As New Font("Arial", 20)
+            Dim SizeF As SizeF = G.MeasureString("Text", TempMeasureFont)
+            TempMeasureFont.Dispose()
             G.Dispose()
             BMP.Dispose()
             TempShape = New UPCTextClass

@@ -91,6 +91,13 @@ Partial Public Class fLabelsSetup
 
             TempCurrentLabel.Shapes.Remove(ModGeneral.General.FindObjectInCollection(TempCurrentLabel.Shapes, TempSelectedObject))
 
+            'Disattach UPC Text from UPC
+            If TempCutObject.Name = "UPC Text" Then
+                For Each Temp In TempCurrentLabel.Shapes
+                    If Temp.Name = "UPC" Then Temp.UPCTextObject = Nothing
+                Next
+            End If
+
             'Remove input texts
             If TempCutObject.Name = "Input Text" Then
                 TempCurrentLabel.InputTexts.Remove(TempSelectedObject)
@@ -257,7 +264,9 @@ Partial Public Class fLabelsSetup
         ' Transparency maps to the pen's alpha inversely. For example, 40 gives 255 - 0.4 * 255 =
         ' 153, and 100 gives 0. The colour and width of the current border are carried over into
         ' the new Pen.
+        Dim TempOldBorder As Pen = TempSelectedObject.Border
         TempSelectedObject.Border = New Pen(System.Drawing.Color.FromArgb(255 - ((TempValue / 100) * 255), TempSelectedObject.Border.Color.R, TempSelectedObject.Border.Color.G, TempSelectedObject.Border.Color.B), TempSelectedObject.Border.Width)
+        TempOldBorder.Dispose()
         DrawCurrentLabel()
     End Sub
 

@@ -50,6 +50,8 @@ Public Class fMain
             Prg.Document.Pages.Add(New PageClass)
             ' Item(1) is the single page just added, so pages are read from index 1.
             TempCurrentPage = Prg.Document.Pages.Item(1)
+            TempCurrentLabel = Nothing
+            Prg.CurrentInput = Nothing
 
             TempCurrentPage.GenerateLabels()
 
@@ -241,6 +243,7 @@ Public Class fMain
         General.GraphicsSetHighQuality(tempGraphic)
         TempCurrentPage.PrintPage(tempGraphic, TempArea, False)
 
+        If Not IsNothing(picPage.Image) Then picPage.Image.Dispose()
         picPage.Image = tempBitmap
 
         picPage.Refresh()
@@ -298,6 +301,7 @@ Public Class fMain
             tempRect = New Rectangle(TempPosition.X - 4 * tempZoom, TempPosition.Y - 4 * tempZoom, 8 * tempZoom, 8 * tempZoom)
 
             tempGraphic.DrawImage(picDot.Image, tempRect)
+            tempGraphic.Dispose()
         End If
 
         TempCurrentPage.ColumnSpacing = TempOldPage.ColumnSpacing
@@ -404,6 +408,8 @@ Public Class fMain
 
             TempCurrentDocument.LoadFromList(TempListDocument, 0)
             TempCurrentPage = TempCurrentDocument.Pages.Item(1)
+            TempCurrentLabel = Nothing
+            Prg.CurrentInput = Nothing
 
             TempCurrentDocument.Modified = False
 
@@ -433,11 +439,11 @@ Public Class fMain
     ''' <summary>
     ''' This override sees keys before the focused control does. Returning True consumes the key,
     ''' and returning False lets it go on. It is switched off while the zoom, mode or UPC start
-    ''' controls have focus.
+    ''' controls have focus, and until a label on the page has been clicked.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, _
        ByVal keyData As System.Windows.Forms.Keys) As Boolean
-        If TempPreviewKeyEnabled Then
+        If TempPreviewKeyEnabled And Not IsNothing(TempCurrentLabel) Then
             Dim TempInput As Object = Nothing
             Dim TempLabel As LabelClass = Nothing
 
@@ -634,7 +640,7 @@ Public Class fMain
         ' handlers.
         comboMode.SelectedItem = "Edit"
 
-        comboZoom.SelectedText = Prg.DefaultZoom.ToString
+        comboZoom.SelectedText = Prg.DefaultZoom.ToString(Globalization.CultureInfo.InvariantCulture)
         mShowUPCLeading.Checked = Prg.DefaultLeadingZeros
         mShowUPCCRC.Checked = Prg.DefaultCRC
         striptUpcStart.Text = Prg.DefaultStartUPC.ToString
@@ -1232,6 +1238,9 @@ Public Class fMain
 
                                     TempPreviousLabelTemplate = TempKey
                                     DrawLabel(TempKey)
+
+                                    TempCurrentPage.Modified = True
+                                    TempCurrentDocument.Modified = True
                                 End If
                             End If
                         End If
@@ -1269,7 +1278,7 @@ Public Class fMain
 
             DrawPage()
 
-            comboZoom.Text = TempZoom.ToString
+            comboZoom.Text = TempZoom.ToString(Globalization.CultureInfo.InvariantCulture)
 
             Prg.DefaultZoom = TempZoom
         End If

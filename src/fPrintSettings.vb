@@ -66,7 +66,7 @@ Public Class fPrintSettings
             radioHorizontal.Checked = True
         End If
 
-        If General.IsPrinterColor(TempCurrentDocument.PrinterSettings.PrinterName) Then
+        If General.IsPrinterColor(comboPrinters.SelectedItem) Then
             checkColor.Enabled = True
             checkColor.Checked = TempCurrentDocument.PrintInColor
         Else

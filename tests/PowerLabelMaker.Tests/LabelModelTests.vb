@@ -76,13 +76,21 @@ Public Class LabelModelTests
         TempPage.Labels.Add(MakeLabel(), "3,12")
         TempPage.Labels("3,12").Key = "3,12"
         TempPage.Labels("1,1").Visible = False
+        TempPage.ColumnSpacing = 1.5
+        ' Numbers are written the same way when the user's culture has a decimal comma.
+        Dim TempCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
         TempDocument.SaveToList(TempList, True)
+        Threading.Thread.CurrentThread.CurrentCulture = TempCulture
         TempLoaded.LoadFromList(TempList, 1)
 
         TempPage = TempLoaded.Pages(1)
         Assert.Equal(48, TempPage.Labels.Count)
         Assert.False(TempPage.Labels("1,1").Visible)
         Assert.Equal(7, TempPage.Labels("3,12").Shapes.Count)
+        Assert.Equal(1.5F, TempPage.ColumnSpacing)
+        ' A copied document keeps its labels under their keys.
+        Assert.Equal(7, TempLoaded.Clone.Pages(1).Labels("3,12").Shapes.Count)
     End Sub
 
     ''' <summary>
@@ -108,6 +116,13 @@ Public Class LabelModelTests
             If TempBitmap.GetPixel(TempX, 300).GetBrightness < 0.3 Then TempDark += 1
         Next
         Assert.InRange(TempDark, 40, 140)
+
+        ' A hidden label is a white cell of its own size.
+        TempLabel.Visible = False
+        TempBitmap = New Bitmap(850, 1100)
+        TempPage.PrintPage(Graphics.FromImage(TempBitmap), New Rectangle(0, 0, 800, 440), False)
+        Assert.Equal(Color.White.ToArgb, TempBitmap.GetPixel(20, 400).ToArgb)
+        Assert.Equal(0, TempBitmap.GetPixel(20, 600).A)
     End Sub
 
     ''' <summary>

@@ -231,6 +231,14 @@ Public Class LabelsSetupTests
         TempSetup.listShapes.SelectedIndex = 3
         TempSetup.mstripDelete.PerformClick()
         Assert.Equal({"Input Text", "Input Text", "Input Text"}, TempLabel.GetShapeNames)
+        ' A cut UPC text frees its UPC too.
+        TempSetup.mstripAddUPC.PerformClick()
+        TempSetup.mstripAddUPCText.PerformClick()
+        TempSetup.listShapes.SelectedIndex = 4
+        TempSetup.mstripCut.PerformClick()
+        TempSetup.listShapes.SelectedIndex = 3
+        Assert.Equal("", AnswerMessage(Sub() TempSetup.mstripDelete.PerformClick(), DialogResult.OK))
+        Assert.Equal(3, TempLabel.Shapes.Count)
 
         TempSetup.comboZoom.Text = "2"
         Assert.Equal(New Size(800, 440), TempSetup.picLabel.Size)

@@ -159,6 +159,8 @@ Public Class MainWindowTests
     ''' </summary>
     <Fact>
     Public Sub EditModeMovesBetweenInputsAndEditsThem()
+        ' Before a label is clicked the keys are not taken.
+        Assert.False(CallPrivate(TempMain, "ProcessCmdKey", New Message, Keys.Right))
         AddTemplate()
         Mouse("MouseDown", "Fill", 1, 1)
         Mouse("MouseDown", "Edit", 1, 1)
@@ -205,6 +207,11 @@ Public Class MainWindowTests
         Assert.Equal({"Box 9", "Lot 7"}, TempEdit.ListBox1.Items.Cast(Of String))
         AnswerMessage(Sub() TempEdit.ClearQuickListToolStripMenuItem.PerformClick(), DialogResult.Yes)
         Assert.Equal(0, TempEdit.ListBox1.Items.Count)
+
+        ' A new document leaves no input of the old page to edit.
+        Answer(Sub() TempMain.mNew.PerformClick(), Sub(TempForm As fNewOptions) TempForm.OK_Button.PerformClick())
+        Assert.Null(Prg.CurrentInput)
+        Assert.False(CallPrivate(TempMain, "ProcessCmdKey", New Message, Keys.Enter))
     End Sub
 
     ''' <summary>
@@ -295,6 +302,14 @@ Public Class MainWindowTests
         TempMain.comboZoom.Text = "1.5"
         CallPrivate(TempMain, "comboZoom_KeyPress", TempMain.comboZoom, New KeyPressEventArgs(vbCr))
         Assert.Equal(CInt(TempWidth * 1.5), TempMain.picPage.Height)
+
+        ' The zoom shown is read back alike when the user's culture has a decimal comma.
+        Dim TempCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        CallPrivate(TempMain, "comboZoom_KeyPress", TempMain.comboZoom, New KeyPressEventArgs(vbCr))
+        CallPrivate(TempMain, "comboZoom_KeyPress", TempMain.comboZoom, New KeyPressEventArgs(vbCr))
+        Threading.Thread.CurrentThread.CurrentCulture = TempCulture
+        Assert.Equal(1.5F, Prg.DefaultZoom)
     End Sub
 
     ''' <summary>

@@ -15,7 +15,11 @@ Public Class SettingsTests
         Prg.DefaultCRC = False
         Prg.RecentFile = TempRecent
         Prg.SerialCode = "AB-12 ÄÖ"
+        ' The zoom is written the same way when the user's culture has a decimal comma.
+        Dim TempCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
         Prg.SaveProgramSettings()
+        Threading.Thread.CurrentThread.CurrentCulture = TempCulture
         TempLoaded.LoadProgramSettings()
 
         Assert.False(TempLoaded.FirstRun)
