@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Shared helpers for files, text, barcodes, drawing and form positions. The printer queries are
-''' in GeneralClass.2.vb.
+''' in GeneralClass.Printers.vb.
 ''' </summary>
 Public Class GeneralClass
     ''' <summary>
