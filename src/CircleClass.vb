@@ -26,7 +26,6 @@ Public Class CircleClass
         Background.Gradient.CopyTo(TempObject.Background.Gradient)
     End Sub
     Public Sub DrawShape(ByRef g As Graphics, Optional ByVal TempScaleX As Single = 1.0F, Optional ByVal TempScaleY As Single = 1.0F)
-        Dim LineWidthRadius As Single = Radius + Border.Width / 2
         ' Grown by half the border width on each side so the stroke lies outside the filled
         ' ellipse. Example: Size.Width 100 and border 4 give a box starting 2 px further left, 103
         ' wide.
@@ -36,8 +35,6 @@ Public Class CircleClass
         Dim TempTransformMatrix As GraphicsState = g.Save
         Dim X As Single = Position.X - TempPosition.Width / 2
         Dim Y As Single = Position.Y - TempPosition.Height / 2
-        Dim Width As Single = TempPosition.Width
-        Dim Height As Single = TempPosition.Height
         ' Appended in written order: undo the zoom, move the pivot to the origin, rotate, move
         ' back, reapply the zoom. Rotation thus happens in unzoomed coordinates.
         g.ScaleTransform(1.0F / TempScaleX, 1.0F / TempScaleY, MatrixOrder.Append)

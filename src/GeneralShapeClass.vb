@@ -114,9 +114,7 @@ Public Class GeneralShapeClass
     ''' Distance from the shape's Position to the given point.
     ''' </summary>
     Function GetDistance(ByRef TempPosX As Integer, ByRef TempPosY As Integer) As Single
-        Dim TempDistMin As Single = -1.0F
-        TempDistMin = General.Distance(Position.X, Position.Y, TempPosX, TempPosY)
-        Return TempDistMin
+        Return General.Distance(Position.X, Position.Y, TempPosX, TempPosY)
     End Function
 #Region "IDisposable Support"
     Private disposedValue As Boolean ' So ermitteln Sie überflüssige Aufrufe

@@ -60,22 +60,13 @@ Public Class InputTextClass
     ''' </summary>
     Public Sub DrawRectangle(ByRef g As Graphics, Optional ByVal TempScaleX As Single = 1.0F, Optional ByVal TempScaleY As Single = 1.0F)
         Dim TempTransformMatrix As GraphicsState = g.Save
-        Dim TempTextSize As SizeF = g.MeasureString(Value, Font)
-        Dim TempWidth As Single = TempTextSize.Width
-        Dim TempHeight As Single = TempTextSize.Height
-        Dim TempStringFormat As New StringFormat()
-        TempStringFormat.Alignment = StringAlignment.Near
-        TempStringFormat.LineAlignment = StringAlignment.Center
         Dim TempPosition As Rectangle = New Rectangle((Position.X - Size.Width / 2.0) * TempScaleX, (Position.Y - Size.Height / 2.0) * TempScaleY, Size.Width * TempScaleX, Size.Height * TempScaleY)
-        Dim TempInnerState As GraphicsState = g.Save
         g.ScaleTransform(1.0F / TempScaleX, 1.0F / TempScaleY, MatrixOrder.Append)
         g.TranslateTransform(-Position.X, -Position.Y, MatrixOrder.Append)
         g.RotateTransform(Angle, MatrixOrder.Append)
         g.TranslateTransform(Position.X, Position.Y, MatrixOrder.Append)
         g.ScaleTransform(TempScaleX, TempScaleY, MatrixOrder.Append)
         g.DrawRectangle(Border, TempPosition)
-        TempStringFormat.Dispose()
-        ' Restores the first saved state, which also discards the inner one.
         g.Restore(TempTransformMatrix)
     End Sub
     ''' <summary>
@@ -83,33 +74,17 @@ Public Class InputTextClass
     ''' returning, so the point is neither rotated nor zoomed.
     ''' </summary>
     Public Function DrawFocus(ByRef g As Graphics, Optional ByVal TempScaleX As Single = 1.0F, Optional ByVal TempScaleY As Single = 1.0F) As Point
-        Dim DrawFocusReturnValue As Point = Nothing
-        Dim LineWidthRadius As Single = Radius + Border.Width / 2
-        Dim TempPositionPen As New Rectangle(Position.X - LineWidthRadius, Position.Y - LineWidthRadius, 2 * LineWidthRadius, 2 * LineWidthRadius)
-        Dim TempPosition As Rectangle = New Rectangle(Position.X - Radius, Position.Y - Radius, 2 * Radius, 2 * Radius)
         Dim TempTransformMatrix As GraphicsState = g.Save
-        Dim TempMeasureFont As New Font("Arial", 20)
-        Dim TempTextSize As SizeF = g.MeasureString(Value, TempMeasureFont)
-        TempMeasureFont.Dispose()
-        Dim TempWidth As Single = TempTextSize.Width
-        Dim TempHeight As Single = TempTextSize.Height
-        Dim TempStringFormat As New StringFormat()
-
-        TempStringFormat.Alignment = Me.Alignment
-        TempStringFormat.LineAlignment = StringAlignment.Center
 
         ' Rectangle takes integers, so odd sizes round and the centre can sit one pixel off
         ' Position.
-        TempPosition = New Rectangle(Position.X - Size.Width / 2.0, Position.Y - Size.Height / 2.0, Size.Width, Size.Height)
-        Dim TempInnerState As GraphicsState = g.Save
+        Dim TempPosition As Rectangle = New Rectangle(Position.X - Size.Width / 2.0, Position.Y - Size.Height / 2.0, Size.Width, Size.Height)
         g.ScaleTransform(1.0F / TempScaleX, 1.0F / TempScaleY, MatrixOrder.Append)
         g.TranslateTransform(-Position.X, -Position.Y, MatrixOrder.Append)
         g.RotateTransform(Angle, MatrixOrder.Append)
         g.TranslateTransform(Position.X, Position.Y, MatrixOrder.Append)
         g.ScaleTransform(TempScaleX, TempScaleY, MatrixOrder.Append)
-        DrawFocusReturnValue = New Point(TempPosition.X + TempPosition.Width / 2, TempPosition.Y + TempPosition.Height / 2)
         g.Restore(TempTransformMatrix)
-        TempStringFormat.Dispose()
-        Return DrawFocusReturnValue
+        Return New Point(TempPosition.X + TempPosition.Width / 2, TempPosition.Y + TempPosition.Height / 2)
     End Function
 End Class

@@ -34,11 +34,9 @@ Public Class RectangleClass
         Dim TempPosition As Rectangle
         Dim TempPositionPen As Rectangle
         Dim TempTransformMatrix As GraphicsState = g.Save
-        ' TempPosition is still empty here, so X and Y equal Position, and Width and Height are 0.
+        ' TempPosition is still empty here, so X and Y equal Position.
         Dim X As Single = Position.X - TempPosition.Width / 2
         Dim Y As Single = Position.Y - TempPosition.Height / 2
-        Dim Width As Single = TempPosition.Width
-        Dim Height As Single = TempPosition.Height
         ' Appended in written order: undo the zoom, move, rotate, move, reapply the zoom.
         g.ScaleTransform(1.0F / TempScaleX, 1.0F / TempScaleY, MatrixOrder.Append)
         g.TranslateTransform(-X - Size.Width / 2.0, -Size.Height / 2.0 - Y, MatrixOrder.Append)

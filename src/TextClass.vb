@@ -31,37 +31,26 @@ Public Class TextClass
     ''' </summary>
     Public Overloads Sub CopyTo(ByRef TempObject As TextClass)
 
-        If 1 = 1 Then
-            TempObject.Angle = Me.Angle
-            TempObject.Border = Me.Border.Clone
-            TempObject.Fill = Me.Fill
-            TempObject.FillAngle = Me.FillAngle
-            TempObject.Name = Me.Name
-            TempObject.Position = Me.Position
-            TempObject.Radius = Me.Radius
-            TempObject.Size = Me.Size
-            TempObject.Value = Me.Value
-            TempObject.Font = Me.Font.Clone
-            TempObject.Alignment = Me.Alignment
-            TempObject.Background.Gradient = New GradientClass
-            Me.Background.Gradient.CopyTo(TempObject.Background.Gradient)
-        End If
+        TempObject.Angle = Me.Angle
+        TempObject.Border = Me.Border.Clone
+        TempObject.Fill = Me.Fill
+        TempObject.FillAngle = Me.FillAngle
+        TempObject.Name = Me.Name
+        TempObject.Position = Me.Position
+        TempObject.Radius = Me.Radius
+        TempObject.Size = Me.Size
+        TempObject.Value = Me.Value
+        TempObject.Font = Me.Font.Clone
+        TempObject.Alignment = Me.Alignment
+        TempObject.Background.Gradient = New GradientClass
+        Me.Background.Gradient.CopyTo(TempObject.Background.Gradient)
 
     End Sub
 
     'Draw this shape
     Public Overloads Sub DrawShape(ByRef g As System.Drawing.Graphics, Optional ByVal TempScaleX As Single = 1.0, Optional ByVal TempScaleY As Single = 1.0)
 
-        Dim RadiusOffset As Single = (Me.Radius + Me.Border.Width / 2)
-        Dim BorderRect As Rectangle = New Rectangle(Me.Position.X - RadiusOffset, Me.Position.Y - RadiusOffset, 2 * RadiusOffset, 2 * RadiusOffset)
-        Dim TextRect As Rectangle = New Rectangle(Me.Position.X - Me.Radius, Me.Position.Y - Me.Radius, 2 * Me.Radius, 2 * Me.Radius)
-
-        Dim PrevState As System.Drawing.Drawing2D.GraphicsState = g.Save() 'Determine how big the text will be without the transformation
-        Dim DefaultFontSizeHeight As Single
-        Dim DefaultFontSizeWidth As Single
-        Dim DefaultFontSize As SizeF = g.MeasureString(Me.Value, Me.Font)
-        DefaultFontSizeWidth = DefaultFontSize.Width
-        DefaultFontSizeHeight = DefaultFontSize.Height
+        Dim PrevState As System.Drawing.Drawing2D.GraphicsState = g.Save()
 
         'Set the centering object for later
         Dim CenterFormat As New System.Drawing.StringFormat()
@@ -84,8 +73,6 @@ Public Class TextClass
         Dim TextRectBasic As Rectangle
         TextRectBasic = New Rectangle(RectX, RectY, RectWidth, RectHeight)
 
-        Dim StateObject As System.Drawing.Drawing2D.GraphicsState = g.Save()
-
         ' Appended after g's transform, this chain maps a point q to s*(R(q/s - Position) +
         ' Position): a turn by Angle about Position*s. With s = 2 and Position (10,0) the pivot is
         ' (20,0).
@@ -107,8 +94,7 @@ Public Class TextClass
         Brush.Dispose()
         CenterFormat.Dispose()
 
-        ' Restoring the first saved state also drops StateObject, so every transform above is
-        ' undone.
+        ' Restoring the saved state undoes every transform above.
         g.Restore(PrevState)
 
     End Sub
@@ -118,17 +104,7 @@ Public Class TextClass
     ''' </summary>
     Public Sub DrawRectangle(ByRef g As System.Drawing.Graphics, Optional ByVal TempScaleX As Single = 1.0, Optional ByVal TempScaleY As Single = 1.0)
 
-        Dim prevState As System.Drawing.Drawing2D.GraphicsState = g.Save() 'Determine how big the text will be without the transformation
-        Dim DefaultFontSizeHeight As Single
-        Dim DefaultFontSizeWidth As Single
-        Dim DefaultFontSize As SizeF = g.MeasureString(Me.Value, Me.Font)
-        DefaultFontSizeWidth = DefaultFontSize.Width
-        DefaultFontSizeHeight = DefaultFontSize.Height
-
-        'Set the centering object for later
-        Dim CenterFormat As New System.Drawing.StringFormat()
-        CenterFormat.Alignment = System.Drawing.StringAlignment.Near
-        CenterFormat.LineAlignment = Drawing.StringAlignment.Center
+        Dim prevState As System.Drawing.Drawing2D.GraphicsState = g.Save()
 
         Dim RectX As Integer
         Dim RectY As Integer
@@ -145,8 +121,6 @@ Public Class TextClass
         Dim TextRect As Rectangle
         TextRect = New Rectangle(RectX, RectY, RectWidth, RectHeight)
 
-        Dim StateObject As System.Drawing.Drawing2D.GraphicsState = g.Save()
-
         g.ScaleTransform(1 / TempScaleX, 1 / TempScaleY, Drawing2D.MatrixOrder.Append)
         g.TranslateTransform(-Me.Position.X, -Me.Position.Y, Drawing2D.MatrixOrder.Append)
         g.RotateTransform(Me.Angle, Drawing2D.MatrixOrder.Append)
@@ -154,7 +128,6 @@ Public Class TextClass
         g.ScaleTransform(TempScaleX, TempScaleY, Drawing2D.MatrixOrder.Append)
 
         g.DrawRectangle(Me.Border, TextRect)
-        CenterFormat.Dispose()
 
         g.Restore(prevState)
 

@@ -27,19 +27,17 @@ Public Class UPCClass
 
     Public Overloads Sub CopyTo(ByRef TempObject As UPCClass)
 
-        If 1 = 1 Then
-            TempObject.Angle = Me.Angle
-            TempObject.Border = Me.Border.Clone
-            TempObject.Fill = Me.Fill
-            TempObject.FillAngle = Me.FillAngle
-            TempObject.Name = Me.Name
-            TempObject.Position = Me.Position
-            TempObject.Radius = Me.Radius
-            TempObject.Size = Me.Size
-            TempObject.Value = Me.Value
-            ' Clone and source share the same UPCTextObject, so drawing either one sets its Value.
-            TempObject.UPCTextObject = Me.UPCTextObject
-        End If
+        TempObject.Angle = Me.Angle
+        TempObject.Border = Me.Border.Clone
+        TempObject.Fill = Me.Fill
+        TempObject.FillAngle = Me.FillAngle
+        TempObject.Name = Me.Name
+        TempObject.Position = Me.Position
+        TempObject.Radius = Me.Radius
+        TempObject.Size = Me.Size
+        TempObject.Value = Me.Value
+        ' Clone and source share the same UPCTextObject, so drawing either one sets its Value.
+        TempObject.UPCTextObject = Me.UPCTextObject
 
     End Sub
 
@@ -77,9 +75,6 @@ Public Class UPCClass
         Dim UPCBitmap As New Bitmap((Len(UPCBits) + 1) * 5, Len(UPCBits) + 1)
         Dim g2 As Drawing.Graphics = Drawing.Graphics.FromImage(UPCBitmap)
 
-        Dim Black As New Pen(Brushes.Black, 1)
-        Dim White As New Pen(Brushes.White, 1)
-
         For i As Integer = 1 To UPCBits.Length
             If Mid(UPCBits, i, 1) = "1" Then
                 ' Each rectangle reaches to the right edge and the next one paints over the
@@ -108,8 +103,6 @@ Public Class UPCClass
         g.Restore(StateObject)
         g2.Dispose()
         UPCBitmap.Dispose()
-        Black.Dispose()
-        White.Dispose()
 
     End Sub
 

@@ -28,37 +28,26 @@ Public Class UPCTextClass
 
     Public Overloads Sub CopyTo(ByRef TempObject As UPCTextClass)
 
-        If 1 = 1 Then
-            TempObject.Angle = Me.Angle
-            TempObject.Border = Me.Border.Clone
-            TempObject.Fill = Me.Fill
-            TempObject.FillAngle = Me.FillAngle
-            TempObject.Name = Me.Name
-            TempObject.Position = Me.Position
-            TempObject.Radius = Me.Radius
-            TempObject.Size = Me.Size
-            TempObject.Value = Me.Value
-            TempObject.Font = Me.Font.Clone
-            TempObject.Alignment = Me.Alignment
-            TempObject.Background.Gradient = New GradientClass
-            Me.Background.Gradient.CopyTo(TempObject.Background.Gradient)
-        End If
+        TempObject.Angle = Me.Angle
+        TempObject.Border = Me.Border.Clone
+        TempObject.Fill = Me.Fill
+        TempObject.FillAngle = Me.FillAngle
+        TempObject.Name = Me.Name
+        TempObject.Position = Me.Position
+        TempObject.Radius = Me.Radius
+        TempObject.Size = Me.Size
+        TempObject.Value = Me.Value
+        TempObject.Font = Me.Font.Clone
+        TempObject.Alignment = Me.Alignment
+        TempObject.Background.Gradient = New GradientClass
+        Me.Background.Gradient.CopyTo(TempObject.Background.Gradient)
 
     End Sub
 
     'Draw this shape
     Public Overloads Sub DrawShape(ByRef g As System.Drawing.Graphics, Optional ByVal TempScaleX As Single = 1.0, Optional ByVal TempScaleY As Single = 1.0)
 
-        Dim RadiusOffset As Single = (Me.Radius + Me.Border.Width / 2)
-        Dim BorderRect As Rectangle = New Rectangle(Me.Position.X - RadiusOffset, Me.Position.Y - RadiusOffset, 2 * RadiusOffset, 2 * RadiusOffset)
-        Dim TextRect As Rectangle = New Rectangle(Me.Position.X - Me.Radius, Me.Position.Y - Me.Radius, 2 * Me.Radius, 2 * Me.Radius)
-
-        Dim prevState As System.Drawing.Drawing2D.GraphicsState = g.Save() 'Determine how big the text will be without the transformation
-        Dim DefaultFontSizeHeight As Single
-        Dim DefaultFontSizeWidth As Single
-
-        Dim PreferedFont As String
-        Dim PreferedFontSize As Integer
+        Dim prevState As System.Drawing.Drawing2D.GraphicsState = g.Save()
 
         Dim TempValue As String = Me.Value
         ' The last character is dropped as the check digit, so "053334768290" shows as
@@ -84,17 +73,6 @@ Public Class UPCTextClass
             End If
         End If
 
-
-        PreferedFont = "Arial"
-        PreferedFontSize = 20
-
-        Dim TempMeasureFont As New System.Drawing.Font(PreferedFont, PreferedFontSize)
-        Dim DefaultFontSize As SizeF = g.MeasureString(TempValue, TempMeasureFont)
-        TempMeasureFont.Dispose()
-        DefaultFontSizeWidth = DefaultFontSize.Width
-        DefaultFontSizeHeight = DefaultFontSize.Height
-
-
         'Set the centering object for later
         Dim CenterFormat As New System.Drawing.StringFormat()
         ' Horizontal placement follows Alignment; vertical placement is always centred.
@@ -113,8 +91,6 @@ Public Class UPCTextClass
 
         Dim TextRectBasic As Rectangle
         TextRectBasic = New Rectangle(RectX, RectY, RectWidth, RectHeight)
-
-        Dim StateObject As System.Drawing.Drawing2D.GraphicsState = g.Save()
 
         ' Same pivot as TextClass: a turn by Angle about Position times the scale.
         g.ScaleTransform(1 / TempScaleX, 1 / TempScaleY, Drawing2D.MatrixOrder.Append)
@@ -137,24 +113,13 @@ Public Class UPCTextClass
         Brush.Dispose()
         CenterFormat.Dispose()
 
-        ' Restoring the first saved state also drops StateObject.
         g.Restore(prevState)
 
     End Sub
 
     Public Sub DrawRectangle(ByRef g As System.Drawing.Graphics, Optional ByVal TempScaleX As Single = 1.0, Optional ByVal TempScaleY As Single = 1.0)
 
-        Dim prevState As System.Drawing.Drawing2D.GraphicsState = g.Save() 'Determine how big the text will be without the transformation
-        Dim DefaultFontSizeHeight As Single
-        Dim DefaultFontSizeWidth As Single
-        Dim DefaultFontSize As SizeF = g.MeasureString(Me.Value, Me.Font)
-        DefaultFontSizeWidth = DefaultFontSize.Width
-        DefaultFontSizeHeight = DefaultFontSize.Height
-
-        'Set the centering object for later
-        Dim CenterFormat As New System.Drawing.StringFormat()
-        CenterFormat.Alignment = System.Drawing.StringAlignment.Near
-        CenterFormat.LineAlignment = Drawing.StringAlignment.Center
+        Dim prevState As System.Drawing.Drawing2D.GraphicsState = g.Save()
 
         Dim RectX As Integer
         Dim RectY As Integer
@@ -171,8 +136,6 @@ Public Class UPCTextClass
         Dim TextRect As Rectangle
         TextRect = New Rectangle(RectX, RectY, RectWidth, RectHeight)
 
-        Dim StateObject As System.Drawing.Drawing2D.GraphicsState = g.Save()
-
         g.ScaleTransform(1 / TempScaleX, 1 / TempScaleY, Drawing2D.MatrixOrder.Append)
         g.TranslateTransform(-Me.Position.X, -Me.Position.Y, Drawing2D.MatrixOrder.Append)
         g.RotateTransform(Me.Angle, Drawing2D.MatrixOrder.Append)
@@ -180,7 +143,6 @@ Public Class UPCTextClass
         g.ScaleTransform(TempScaleX, TempScaleY, Drawing2D.MatrixOrder.Append)
 
         g.DrawRectangle(Me.Border, TextRect)
-        CenterFormat.Dispose()
 
         g.Restore(prevState)
 
