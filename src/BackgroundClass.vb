@@ -57,11 +57,8 @@ Public Class BackgroundClass
     ''' </summary>
     Public Function LoadFromList(ByRef TempList As List(Of String), ByVal TempStartIdx As Integer) As Integer
         Dim ItemStr As String = ""
-        Dim Idx As Integer = 0
+        Dim Idx As Integer = TempStartIdx
 
-        ItemStr = ""
-
-        Idx = TempStartIdx
         Do
             ItemStr = TempList.Item(Idx)
             Idx = Idx + 1

@@ -93,7 +93,6 @@ Public Class DocumentClass
     ''' with no case here, such as [Name] and [PaperSize], are passed over.
     ''' </summary>
     Public Function LoadFromList(ByRef TempList As List(Of String), ByVal TempStartIdx As Integer) As Integer
-        Dim TempInteger As Integer = 0
         Dim TempLine As String = ""
         Dim TempStr() As String
         Dim TempIdx As Integer = TempStartIdx
@@ -159,8 +158,7 @@ Public Class DocumentClass
             ' matches no case and steps past it, so each tag and value pair takes two passes.
             TempLine = TempList(TempIdx)
         Loop Until TempLine = "[EndDocument]"
-        TempInteger = TempIdx
-        Return TempInteger
+        Return TempIdx
     End Function
 
     Public Sub SaveToList(ByRef TempList As List(Of String), ByVal TempIncludePages As Boolean)

@@ -52,7 +52,7 @@ Public Class LabelClass
         Return TempLabel
     End Function
     Public Sub CopyTo(ByRef TempLabel As LabelClass)
-        Dim Temp, SrcObject
+        Dim TempShape, SrcObject
         Dim TempUPC As UPCClass = Nothing
         Dim TempUPCText As UPCTextClass = Nothing
         ' Background, DrawObjectCenter and SelectedObjectShapes are shared with the copy by
@@ -68,13 +68,13 @@ Public Class LabelClass
         TempLabel.Shapes = New Collection
         TempLabel.InputTexts = New List(Of InputTextClass)
         For Each SrcObject In Shapes
-            Temp = SrcObject.Clone
-            If Temp.Name = "UPC" Then TempUPC = Temp
-            If Temp.Name = "UPC Text" Then TempUPCText = Temp
-            TempLabel.Shapes.Add(Temp)
+            TempShape = SrcObject.Clone
+            If TempShape.Name = "UPC" Then TempUPC = TempShape
+            If TempShape.Name = "UPC Text" Then TempUPCText = TempShape
+            TempLabel.Shapes.Add(TempShape)
             ' InputTexts holds the same cloned instances as Shapes, so a change made through
             ' either list shows in both.
-            If SrcObject.Name = "Input Text" Then TempLabel.InputTexts.Add(Temp)
+            If SrcObject.Name = "Input Text" Then TempLabel.InputTexts.Add(TempShape)
         Next
         ' Relinks the cloned barcode to the cloned barcode text, not to the source label's text
         ' object. If there are several of either kind, only the last of each is linked.
@@ -84,12 +84,12 @@ Public Class LabelClass
         TempLabel.Visible = Visible
     End Sub
     Public Function GetShapeNames() As List(Of String)
-        Dim Temp As New List(Of String)
+        Dim TempNames As New List(Of String)
         Dim TempObject
         For Each TempObject In Shapes
-            Temp.Add(TempObject.Name)
+            TempNames.Add(TempObject.Name)
         Next
-        Return Temp
+        Return TempNames
     End Function
     ''' <summary>
     ''' Each "[Tag]" line is followed by its value line. The background comes next, then every shape
@@ -195,52 +195,52 @@ Public Class LabelClass
         XRatio = Size.Width / OriginalWidth
         YRatio = Size.Height / OriginalHeight
         Dim TempBitmap As New Bitmap(Size.Width, Size.Height)
-        Dim Temp As Graphics = Graphics.FromImage(TempBitmap)
-        ModGeneral.General.GraphicsSetHighQuality(Temp)
+        Dim TempGraphics As Graphics = Graphics.FromImage(TempBitmap)
+        ModGeneral.General.GraphicsSetHighQuality(TempGraphics)
 
         ' The background is drawn before ScaleTransform, so its coordinates are output pixels.
         ' Shapes after it use original-size coordinates.
-        Background.DrawBackground(Temp, -1, -1, Size.Width + 1, Size.Height + 1)
-        Temp.ScaleTransform(XRatio, YRatio)
+        Background.DrawBackground(TempGraphics, -1, -1, Size.Width + 1, Size.Height + 1)
+        TempGraphics.ScaleTransform(XRatio, YRatio)
 
         Dim TempObject
         For Each TempObject In Shapes
-            TempObject.DrawShape(Temp, XRatio, YRatio)
+            TempObject.DrawShape(TempGraphics, XRatio, YRatio)
         Next
         If Not IsNothing(DrawObjectCenter) Then
             ' Undoes the scale so the handles keep a fixed pixel size at any zoom. Their positions
             ' are scaled by hand instead.
-            Temp.ScaleTransform(1 / XRatio, 1 / YRatio)
+            TempGraphics.ScaleTransform(1 / XRatio, 1 / YRatio)
             If DrawObjectCenter.Name = "Text" Or DrawObjectCenter.Name = "UPC Text" Or DrawObjectCenter.Name = "Input Text" Then
-                DrawObjectCenter.DrawRectangle(Temp, XRatio, YRatio)
+                DrawObjectCenter.DrawRectangle(TempGraphics, XRatio, YRatio)
             End If
             ' SelectedObjectShapes must hold the keys "Move", "Rotate", "Width", "Height" and
             ' "WidthHeight"; a Collection lookup by a missing key throws.
             SelectedObjectShapes("Move").Position = New Point(DrawObjectCenter.Position.X * XRatio, DrawObjectCenter.Position.Y * YRatio)
-            SelectedObjectShapes("Move").DrawShape(Temp, 1, 1)
+            SelectedObjectShapes("Move").DrawShape(TempGraphics, 1, 1)
             ' Handle offsets are in output pixels: Rotate sits 15 left and 15 down, Width 20
             ' right, Height 20 up, WidthHeight 14 right and 16 up.
             SelectedObjectShapes("Rotate").Position = New Point((DrawObjectCenter.Position.X * XRatio) - 15, (DrawObjectCenter.Position.Y * YRatio) + 15)
-            SelectedObjectShapes("Rotate").DrawShape(Temp, 1, 1)
+            SelectedObjectShapes("Rotate").DrawShape(TempGraphics, 1, 1)
             SelectedObjectShapes("Width").Position = New Point((DrawObjectCenter.Position.X * XRatio) + 20, DrawObjectCenter.Position.Y * YRatio)
-            SelectedObjectShapes("Width").DrawShape(Temp, 1, 1)
+            SelectedObjectShapes("Width").DrawShape(TempGraphics, 1, 1)
             SelectedObjectShapes("Height").Position = New Point(DrawObjectCenter.Position.X * XRatio, (DrawObjectCenter.Position.Y * YRatio) - 20)
-            SelectedObjectShapes("Height").DrawShape(Temp, 1, 1)
+            SelectedObjectShapes("Height").DrawShape(TempGraphics, 1, 1)
 
             SelectedObjectShapes("WidthHeight").Position = New Point((DrawObjectCenter.Position.X * XRatio) + 14, (DrawObjectCenter.Position.Y * YRatio) - 16)
-            SelectedObjectShapes("WidthHeight").DrawShape(Temp, 1, 1)
+            SelectedObjectShapes("WidthHeight").DrawShape(TempGraphics, 1, 1)
         End If
 
 
-        Temp.Dispose()
+        TempGraphics.Dispose()
 
         Dim TempBitmap2 As New Bitmap(Size.Width, Size.Height)
-        Temp = Graphics.FromImage(TempBitmap2)
+        TempGraphics = Graphics.FromImage(TempBitmap2)
 
         ' The rendered image is placed at Position inside a bitmap of the same size, so any part
         ' pushed past the edge is cut off.
-        Temp.DrawImage(TempBitmap, Position.X, Position.Y, Size.Width, Size.Height)
-        Temp.Dispose()
+        TempGraphics.DrawImage(TempBitmap, Position.X, Position.Y, Size.Width, Size.Height)
+        TempGraphics.Dispose()
         TempBitmap.Dispose()
         If Not IsNothing(TempPictureBox.Image) Then TempPictureBox.Image.Dispose()
         TempPictureBox.Image = TempBitmap2
@@ -252,7 +252,7 @@ Public Class LabelClass
     ''' gives a 2000x1000 bitmap in high resolution, or 400x200 at the default low-resolution scale
     ''' of 2.
     ''' </summary>
-    Public Sub DrawLabel(ByRef i As Graphics, ByVal TempX1 As Integer, ByVal TempY1 As Integer, ByVal TempWidth As Integer, ByVal TempHeight As Integer, ByVal TempHighRes As Boolean, Optional ByVal TempLowResScale As Integer = 2)
+    Public Sub DrawLabel(ByRef g As Graphics, ByVal TempX1 As Integer, ByVal TempY1 As Integer, ByVal TempWidth As Integer, ByVal TempHeight As Integer, ByVal TempHighRes As Boolean, Optional ByVal TempLowResScale As Integer = 2)
         If TempHighRes = True Then
             TempWidth *= HiresFactor
             TempHeight *= HiresFactor
@@ -261,43 +261,43 @@ Public Class LabelClass
             TempHeight *= TempLowResScale
         End If
         Dim TempBitmap As New Bitmap(TempWidth, TempHeight)
-        Dim Temp As Graphics = Graphics.FromImage(TempBitmap)
+        Dim TempGraphics As Graphics = Graphics.FromImage(TempBitmap)
         Dim XRatio As Single
         Dim YRatio As Single
         XRatio = TempWidth / OriginalWidth
         YRatio = TempHeight / OriginalHeight
-        Temp.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
-        Temp.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-        Temp.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
-        Temp.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
+        TempGraphics.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
+        TempGraphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        TempGraphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+        TempGraphics.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
 
         If Visible = True Then
-            Background.DrawBackground(Temp, -1, -1, TempWidth + 1, TempHeight + 1)
-            Temp.ScaleTransform(XRatio, YRatio)
+            Background.DrawBackground(TempGraphics, -1, -1, TempWidth + 1, TempHeight + 1)
+            TempGraphics.ScaleTransform(XRatio, YRatio)
             Dim TempObject
             For Each TempObject In Shapes
-                TempObject.DrawShape(Temp, XRatio, YRatio)
+                TempObject.DrawShape(TempGraphics, XRatio, YRatio)
             Next
 
             If Not IsNothing(DrawObjectCenter) Then
-                Temp.ScaleTransform(1 / XRatio, 1 / YRatio)
+                TempGraphics.ScaleTransform(1 / XRatio, 1 / YRatio)
                 If DrawObjectCenter.Name = "Text" Or DrawObjectCenter.Name = "UPC Text" Or DrawObjectCenter.Name = "Input Text" Then
-                    DrawObjectCenter.DrawRectangle(Temp, XRatio, YRatio)
+                    DrawObjectCenter.DrawRectangle(TempGraphics, XRatio, YRatio)
                 End If
                 SelectedObjectShapes("Move").Position = New Point(DrawObjectCenter.Position.X * XRatio, DrawObjectCenter.Position.Y * YRatio)
-                SelectedObjectShapes("Move").DrawShape(Temp, 1, 1)
+                SelectedObjectShapes("Move").DrawShape(TempGraphics, 1, 1)
                 SelectedObjectShapes("Rotate").Position = New Point((DrawObjectCenter.Position.X * XRatio) - 15, (DrawObjectCenter.Position.Y * YRatio) + 15)
-                SelectedObjectShapes("Rotate").DrawShape(Temp, 1, 1)
+                SelectedObjectShapes("Rotate").DrawShape(TempGraphics, 1, 1)
                 SelectedObjectShapes("Width").Position = New Point((DrawObjectCenter.Position.X * XRatio) + 20, DrawObjectCenter.Position.Y * YRatio)
-                SelectedObjectShapes("Width").DrawShape(Temp, 1, 1)
+                SelectedObjectShapes("Width").DrawShape(TempGraphics, 1, 1)
                 SelectedObjectShapes("Height").Position = New Point(DrawObjectCenter.Position.X * XRatio, (DrawObjectCenter.Position.Y * YRatio) - 20)
-                SelectedObjectShapes("Height").DrawShape(Temp, 1, 1)
+                SelectedObjectShapes("Height").DrawShape(TempGraphics, 1, 1)
 
                 SelectedObjectShapes("WidthHeight").Position = New Point((DrawObjectCenter.Position.X * XRatio) + 14, (DrawObjectCenter.Position.Y * YRatio) - 16)
-                SelectedObjectShapes("WidthHeight").DrawShape(Temp, 1, 1)
+                SelectedObjectShapes("WidthHeight").DrawShape(TempGraphics, 1, 1)
             End If
         Else
-            Temp.FillRectangle(Brushes.White, -1, -1, TempWidth + 1, TempHeight + 1)
+            TempGraphics.FillRectangle(Brushes.White, -1, -1, TempWidth + 1, TempHeight + 1)
         End If
 
         ' Restores the requested size for the final DrawImage. The division is exact because
@@ -309,9 +309,9 @@ Public Class LabelClass
             TempWidth /= TempLowResScale
             TempHeight /= TempLowResScale
         End If
-        Temp.DrawString(ModGeneral.General.Decrypt("2356", "lŒ=û*hå™4y²ºŽÐ6" & Chr(16)), New Font("Arial", 12), Brushes.Black, 0, 0)
-        i.DrawImage(TempBitmap, TempX1, TempY1, TempWidth, TempHeight)
-        Temp.Dispose()
+        TempGraphics.DrawString(ModGeneral.General.Decrypt("2356", "lŒ=û*hå™4y²ºŽÐ6" & Chr(16)), New Font("Arial", 12), Brushes.Black, 0, 0)
+        g.DrawImage(TempBitmap, TempX1, TempY1, TempWidth, TempHeight)
+        TempGraphics.Dispose()
         TempBitmap.Dispose()
     End Sub
     ''' <summary>
@@ -342,7 +342,6 @@ Public Class LabelClass
     ''' returns the empty string unless a handle is closer than 7 pixels.
     ''' </summary>
     Public Function FindClosestCommand(ByVal TempPosXPercent As Single, ByVal TempPosYPercent As Single) As String
-        Dim TempClosestObject As Object = Nothing
         Dim TempPosX, TempPosY As Integer
         TempPosX = TempPosXPercent * Size.Width
         TempPosY = TempPosYPercent * Size.Height
@@ -558,19 +557,17 @@ Public Class LabelClass
     ''' If the same instance appears twice, the later index is used.
     ''' </summary>
     Public Function GetNextEditableText() As Object
-        Dim TempObject As Object = Nothing
-
-        Dim CountClosest As Integer = -1
-        Dim CurrentObject As Object = Nothing
+        Dim TempCurrentIdx As Integer = -1
+        Dim TempNextObject As Object = Nothing
         For n = 0 To InputTexts.Count - 1
             If InputTexts(n) Is ModGeneral.Prg.CurrentInput Then
-                CountClosest = n
+                TempCurrentIdx = n
             End If
         Next
-        If CountClosest > -1 AndAlso CountClosest < InputTexts.Count - 1 Then
-            CurrentObject = InputTexts(CountClosest + 1)
+        If TempCurrentIdx > -1 AndAlso TempCurrentIdx < InputTexts.Count - 1 Then
+            TempNextObject = InputTexts(TempCurrentIdx + 1)
         End If
-        Return CurrentObject
+        Return TempNextObject
     End Function
     ' IDisposable
     Protected Overridable Sub Dispose(disposing As Boolean)

@@ -191,16 +191,13 @@ Public Class PageClass
         Dim TempFont As New Font("Arial", 18)
         Dim TempPoint As Point
         Dim TempString As String
-        Dim TempSize As SizeF
         TempString = "Power Label Maker 2"
-        TempSize = g.MeasureString(TempString, TempFont)
         ' With centre alignment the point marks the middle of the text. Going 12 above and 12
         ' below the centre puts the two title lines on either side of it.
         TempPoint = New Point(TempDrawRectangle.Width / 2 + TempDrawRectangle.Left,
                               TempDrawRectangle.Height / 2 + TempDrawRectangle.Top - 12)
         g.DrawString(TempString, TempFont, Brushes.Black, TempPoint, TempStringFormat)
         TempString = "Calibration sheet"
-        TempSize = g.MeasureString(TempString, TempFont)
         TempPoint = New Point(TempDrawRectangle.Width / 2 + TempDrawRectangle.Left,
                               TempDrawRectangle.Height / 2 + TempDrawRectangle.Top + 12)
         g.DrawString(TempString, TempFont, Brushes.Black, TempPoint, TempStringFormat)
@@ -343,7 +340,7 @@ Public Class PageClass
         Dim TempLabel As LabelClass = Nothing
         Dim TempLabelHeight, TempLabelWidth As Integer
         Dim TempLabelRectangle As Rectangle
-        Dim TempIdx As Integer = Val(General.GetStringSection(TempLabelKey, ",", 1))
+        Dim TempColumnIdx As Integer = Val(General.GetStringSection(TempLabelKey, ",", 1))
         Dim TempRowIdx As Integer = Val(General.GetStringSection(TempLabelKey, ",", 2))
         ' These sizes are Integer, unlike in PrintPagePreview, so 211.75 becomes 212. Column 4
         ' then starts at 3 * 212 + 3 = 639 here but at 638 in the preview.
@@ -351,13 +348,13 @@ Public Class PageClass
         TempLabelHeight = (TempDrawRectangle.Height - (Rows - 1) * RowSpacing) / Rows
 
 
-        TempLabelRectangle = New Rectangle(TempDrawRectangle.X + TempLabelWidth * (TempIdx - 1) + ColumnSpacing * (TempIdx - 1),
+        TempLabelRectangle = New Rectangle(TempDrawRectangle.X + TempLabelWidth * (TempColumnIdx - 1) + ColumnSpacing * (TempColumnIdx - 1),
                                             TempDrawRectangle.Y + TempLabelHeight * (TempRowIdx - 1) + RowSpacing * (TempRowIdx - 1),
                                             TempLabelWidth,
                                             TempLabelHeight)
 
-        If IsNothing(Labels(Format(TempIdx, "") & "," & Format(TempRowIdx, ""))) = False Then
-            TempLabel = Labels(Format(TempIdx, "") & "," & Format(TempRowIdx, ""))
+        If IsNothing(Labels(Format(TempColumnIdx, "") & "," & Format(TempRowIdx, ""))) = False Then
+            TempLabel = Labels(Format(TempColumnIdx, "") & "," & Format(TempRowIdx, ""))
             TempLabel.DrawLabel(g, TempLabelRectangle.X, TempLabelRectangle.Y, TempLabelRectangle.Width, TempLabelRectangle.Height, TempHighRes, TempLowResScale)
         End If
     End Sub
@@ -495,20 +492,20 @@ Public Class PageClass
         Dim TempLabel As LabelClass = Nothing
         Dim TempLabelHeight, TempLabelWidth As Integer
         Dim TempLabelRectangle As Rectangle
-        Dim TempIdx As Integer = Val(General.GetStringSection(TempLabelKey, ",", 1))
+        Dim TempColumnIdx As Integer = Val(General.GetStringSection(TempLabelKey, ",", 1))
         Dim TempRowIdx As Integer = Val(General.GetStringSection(TempLabelKey, ",", 2))
         Dim TempWorkingPoint As New Point
         TempLabelWidth = (TempDrawRectangle.Width - (Columns - 1) * ColumnSpacing) / Columns
         TempLabelHeight = (TempDrawRectangle.Height - (Rows - 1) * RowSpacing) / Rows
 
 
-        TempLabelRectangle = New Rectangle(TempDrawRectangle.X + TempLabelWidth * (TempIdx - 1) + ColumnSpacing * (TempIdx - 1),
+        TempLabelRectangle = New Rectangle(TempDrawRectangle.X + TempLabelWidth * (TempColumnIdx - 1) + ColumnSpacing * (TempColumnIdx - 1),
                                             TempDrawRectangle.Y + TempLabelHeight * (TempRowIdx - 1) + RowSpacing * (TempRowIdx - 1),
                                             TempLabelWidth,
                                             TempLabelHeight)
 
-        If IsNothing(Labels(Format(TempIdx, "") & "," & Format(TempRowIdx, ""))) = False Then
-            TempLabel = Labels(Format(TempIdx, "") & "," & Format(TempRowIdx, ""))
+        If IsNothing(Labels(Format(TempColumnIdx, "") & "," & Format(TempRowIdx, ""))) = False Then
+            TempLabel = Labels(Format(TempColumnIdx, "") & "," & Format(TempRowIdx, ""))
             Dim TempShape
             For Each TempShape In TempLabel.Shapes
                 If TempShape Is Prg.CurrentInput Then
@@ -539,10 +536,10 @@ Public Class PageClass
     ''' </summary>
     Public Function GetLabelLeft(ByRef TempCurrentLabel As LabelClass) As LabelClass
         ' The key parts are converted to Integer, so a key that is not two whole numbers throws.
-        Dim TempIdx As Integer = General.GetStringSection(TempCurrentLabel.Key, ",", 1)
+        Dim TempColumnIdx As Integer = General.GetStringSection(TempCurrentLabel.Key, ",", 1)
         Dim TempRowIdx As Integer = General.GetStringSection(TempCurrentLabel.Key, ",", 2)
-        If TempIdx > 1 Then
-            GetLabelLeft = Labels.Item(Format(TempIdx - 1, "") & "," & Format(TempRowIdx, ""))
+        If TempColumnIdx > 1 Then
+            GetLabelLeft = Labels.Item(Format(TempColumnIdx - 1, "") & "," & Format(TempRowIdx, ""))
         ElseIf TempRowIdx > 1 Then
             GetLabelLeft = Labels.Item(Format(Columns, "") & "," & Format(TempRowIdx - 1, ""))
         Else
@@ -554,10 +551,10 @@ Public Class PageClass
     ''' From the last column it wraps to column 1 of the next row. The last cell gives Nothing.
     ''' </summary>
     Public Function GetLabelRight(ByRef TempCurrentLabel As LabelClass) As LabelClass
-        Dim TempIdx As Integer = General.GetStringSection(TempCurrentLabel.Key, ",", 1)
+        Dim TempColumnIdx As Integer = General.GetStringSection(TempCurrentLabel.Key, ",", 1)
         Dim TempRowIdx As Integer = General.GetStringSection(TempCurrentLabel.Key, ",", 2)
-        If TempIdx < Columns Then
-            GetLabelRight = Labels.Item(Format(TempIdx + 1, "") & "," & Format(TempRowIdx))
+        If TempColumnIdx < Columns Then
+            GetLabelRight = Labels.Item(Format(TempColumnIdx + 1, "") & "," & Format(TempRowIdx))
         ElseIf TempRowIdx < Rows Then
             GetLabelRight = Labels.Item("1," & Format(TempRowIdx + 1, ""))
         Else
@@ -570,12 +567,12 @@ Public Class PageClass
     ''' and "1,1" gives Nothing.
     ''' </summary>
     Public Function GetLabelTop(ByRef TempCurrentLabel As LabelClass) As LabelClass
-        Dim TempIdx As Integer = General.GetStringSection(TempCurrentLabel.Key, ",", 1)
+        Dim TempColumnIdx As Integer = General.GetStringSection(TempCurrentLabel.Key, ",", 1)
         Dim TempRowIdx As Integer = General.GetStringSection(TempCurrentLabel.Key, ",", 2)
         If TempRowIdx > 1 Then
-            GetLabelTop = Labels.Item(Format(TempIdx, "") & "," & Format(TempRowIdx - 1, ""))
-        ElseIf TempIdx > 1 Then
-            GetLabelTop = Labels.Item(Format(TempIdx - 1, "") & "," & Format(Rows, ""))
+            GetLabelTop = Labels.Item(Format(TempColumnIdx, "") & "," & Format(TempRowIdx - 1, ""))
+        ElseIf TempColumnIdx > 1 Then
+            GetLabelTop = Labels.Item(Format(TempColumnIdx - 1, "") & "," & Format(Rows, ""))
         Else
             GetLabelTop = Nothing
         End If
@@ -585,12 +582,12 @@ Public Class PageClass
     ''' From the bottom row it wraps to row 1 of the next column. The last cell gives Nothing.
     ''' </summary>
     Public Function GetLabelBottom(ByRef TempCurrentLabel As LabelClass) As LabelClass
-        Dim TempIdx As Integer = General.GetStringSection(TempCurrentLabel.Key, ",", 1)
+        Dim TempColumnIdx As Integer = General.GetStringSection(TempCurrentLabel.Key, ",", 1)
         Dim TempRowIdx As Integer = General.GetStringSection(TempCurrentLabel.Key, ",", 2)
         If TempRowIdx < Rows Then
-            GetLabelBottom = Labels.Item(Format(TempIdx, "") & "," & Format(TempRowIdx + 1, ""))
-        ElseIf TempIdx < Columns Then
-            GetLabelBottom = Labels.Item(Format(TempIdx + 1, "") & ",1")
+            GetLabelBottom = Labels.Item(Format(TempColumnIdx, "") & "," & Format(TempRowIdx + 1, ""))
+        ElseIf TempColumnIdx < Columns Then
+            GetLabelBottom = Labels.Item(Format(TempColumnIdx + 1, "") & ",1")
         Else
             GetLabelBottom = Nothing
         End If
@@ -601,13 +598,7 @@ Public Class PageClass
     ''' result is passed through as Nothing.
     ''' </summary>
     Public Function GetNextEditableText(ByRef TempCurrentLabel)
-        Dim TempText
-        Dim TempReturnText = Nothing
-        TempText = TempCurrentLabel.GetNextEditableText()
-        If Not IsNothing(TempText) Then
-            TempReturnText = TempText
-        End If
-        GetNextEditableText = TempReturnText
+        GetNextEditableText = TempCurrentLabel.GetNextEditableText()
     End Function
 
 
@@ -622,8 +613,6 @@ Public Class PageClass
         Dim TempShape
         Dim TempValue As Long
         Dim CIdx, RIdx As Integer
-        CIdx = 1
-        RIdx = 1
         TempValue = TempStartValue
         For RIdx = 1 To Rows
             For CIdx = 1 To Columns

@@ -65,7 +65,6 @@ Public Class ProgramClass
     ''' stopped.
     ''' </summary>
     Public Function LoadFromList(ByRef TempList As List(Of String), ByVal TempStartIdx As Integer) As Integer
-        Dim TempLoadFromListReturnValue As Integer = Nothing
         Dim TempScannedLine As String = ""
         Dim idx As Integer = TempStartIdx
         Do
@@ -102,8 +101,7 @@ Public Class ProgramClass
             End Select
             TempScannedLine = TempList(idx)
         Loop While idx < TempList.Count - 1
-        TempLoadFromListReturnValue = idx
-        Return TempLoadFromListReturnValue
+        Return idx
     End Function
     ''' <summary>
     ''' Writes each setting as a marker line followed by exactly one value line, the layout
@@ -137,8 +135,7 @@ Public Class ProgramClass
     ''' </summary>
     Sub LoadTemplates(ByVal TempList As List(Of String), Optional ByVal TempAdd As Boolean = False)
         Dim TempScannedLine As String
-        Dim idx As Integer = Nothing
-        idx = 0
+        Dim idx As Integer = 0
         If TempAdd = False Then
             BackgroundTemplates.Clear()
             LabelTemplates.Clear()
@@ -174,8 +171,7 @@ Public Class ProgramClass
     ''' </summary>
     Sub LoadPrinterTemplates(ByVal TempList As List(Of String))
         Dim TempScannedLine As String
-        Dim idx As Integer = Nothing
-        idx = 0
+        Dim idx As Integer = 0
         DocumentTemplates.Clear()
         If TempList.Count > 0 Then
             Do
@@ -202,20 +198,20 @@ Public Class ProgramClass
     ''' start key.
     ''' </summary>
     Function GetListData(ByVal TempList As List(Of String), ByVal TempStartKey As String, ByVal TempEndKey As String) As List(Of String)
-        Dim TempGetListDataReturnValue As List(Of String) = New List(Of String)
+        Dim TempListData As List(Of String) = New List(Of String)
         Dim SaveData As Boolean = False
         For Each TempScannedLine As String In TempList
             If TempScannedLine = TempEndKey Then
                 SaveData = False
             End If
             If SaveData = True Then
-                TempGetListDataReturnValue.Add(TempScannedLine)
+                TempListData.Add(TempScannedLine)
             End If
             If TempScannedLine = TempStartKey Then
                 SaveData = True
             End If
         Next
-        Return TempGetListDataReturnValue
+        Return TempListData
     End Function
     ''' <summary>
     ''' Returns 1 if the first version is higher, -1 if lower, else 0. Parts are compared as
@@ -223,7 +219,7 @@ Public Class ProgramClass
     ''' "1.2.1" give 0. A non-numeric part throws InvalidCastException.
     ''' </summary>
     Function CompareVersion(ByVal TempVersion1 As String, ByVal TempVersion2 As String) As Integer
-        Dim dummy As Integer = 0
+        Dim TempResult As Integer = 0
         If TempVersion1 <> TempVersion2 Then
             Dim TempArray1() As String = TempVersion1.Split(".")
             Dim TempArray2() As String = TempVersion2.Split(".")
@@ -233,17 +229,17 @@ Public Class ProgramClass
                 ' Only the first differing part decides the result.
                 If IsCompared = False Then
                     If CType(TempArray1(i), Integer) > CType(TempArray2(i), Integer) Then
-                        dummy = 1
+                        TempResult = 1
                         IsCompared = True
                     End If
                     If CType(TempArray1(i), Integer) < CType(TempArray2(i), Integer) Then
-                        dummy = -1
+                        TempResult = -1
                         IsCompared = True
                     End If
                 End If
                 i += 1
             Loop
         End If
-        Return dummy
+        Return TempResult
     End Function
 End Class
