@@ -19,10 +19,10 @@ Public Class fMain
     Private TempCurrentPage As PageClass
     Private TempCurrentLabelTemplate As LabelClass
     ''' <summary>
-    ''' Holds the key of the label painted last, not a template. A Paint drag uses it to avoid
-    ''' repainting the same label.
+    ''' Holds the key of the label painted last. A Paint drag uses it to avoid repainting the same
+    ''' label.
     ''' </summary>
-    Private TempPreviousLabelTemplate As String
+    Private TempPreviousLabelKey As String
     Public TempCurrentLabel As LabelClass
     ''' <summary>
     ''' Visibility value chosen at mouse-down in Toggle mode and applied by the drag that follows.
@@ -314,7 +314,7 @@ Public Class fMain
     ''' upright paper), where the screen drawing passes False. HasMorePages is never set, so one
     ''' page is printed.
     ''' </summary>
-    Private Sub PrintPagePreview(ByVal sender As Object, ByVal ev As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintCurrentPage(ByVal sender As Object, ByVal ev As System.Drawing.Printing.PrintPageEventArgs)
         Dim TempGraphic As Graphics = ev.Graphics
         Dim TempArea As Rectangle
         Dim TempAreaX As Integer = 0
@@ -473,7 +473,7 @@ Public Class fMain
                     Return True
                 Case Keys.Enter
                     If Not IsNothing(Prg.CurrentInput) Then
-                        Dim TempText, TempNewText As String
+                        Dim TempNewText As String
 
                         If Prg.CurrentInput.Name = "UPC" Then
                             TempNewText = InputBox("Enter new UPC code", "PLM - Enter UPC Code", Prg.CurrentInput.Value)
@@ -859,14 +859,13 @@ Public Class fMain
         TempDoc.PrinterSettings = TempCurrentDocument.PrinterSettings
         TempDoc.DefaultPageSettings = TempCurrentDocument.PageSettings
 
-        AddHandler TempDoc.PrintPage, AddressOf PrintPagePreview
+        AddHandler TempDoc.PrintPage, AddressOf PrintCurrentPage
 
         TempDoc.Print()
     End Sub
 
     Private Sub mOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mOrder.Click
         Dim TempWeb As fWeb = New fWeb
-        Dim TempDoDispose As Boolean = True
 
         TempWeb.Web.Navigate("http://software.zenmevel.com/PLM/PLM.txt")
         Application.DoEvents()
@@ -904,9 +903,7 @@ Public Class fMain
             MsgBox("Error when trying to access order site." & ChrW(13) & ChrW(10) & "Please visit software.zenmevel.com for ordering informations.")
         End If
 
-        If TempDoDispose Then
-            TempWeb.Dispose()
-        End If
+        TempWeb.Dispose()
     End Sub
 
     Private Sub mExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mExit.Click
@@ -936,7 +933,6 @@ Public Class fMain
 
     Private Sub mInfoCheckUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mInfoCheckUpdate.Click
         Dim TempWeb As fWeb = New fWeb
-        Dim TempDoDispose As Boolean = True
 
         TempWeb.Web.Navigate("http://software.zenmevel.com/PLM/PLM.txt")
         Application.DoEvents()
@@ -980,9 +976,7 @@ Public Class fMain
             MsgBox("Could not connect to the update site." & ChrW(13) & ChrW(10) & "Please visit software.zenmevel.com for update informations.")
         End If
 
-        If TempDoDispose Then
-            TempWeb.Dispose()
-        End If
+        TempWeb.Dispose()
     End Sub
 
     Private Sub mRegistrationInfos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -1009,7 +1003,7 @@ Public Class fMain
         fPageSetup.ShowDialog()
 
         ShowDocumentTemplates()
-        ApplyPageTemplate("0")
+        ApplyPageTemplate(0)
         DrawPage()
     End Sub
 
@@ -1045,9 +1039,7 @@ Public Class fMain
                 Select Case comboMode.SelectedItem
                     Case "Add to Templates"
                         If Not IsNothing(TempCurrentLabel) Then
-                            Dim TempLabel As New LabelClass
-
-                            TempLabel = TempCurrentLabel.Clone
+                            Dim TempLabel As LabelClass = TempCurrentLabel.Clone
                             Prg.LabelTemplates.Add(TempLabel)
 
                             ' Rebuilding the thumbnails also resets the selected template to the
@@ -1090,7 +1082,6 @@ Public Class fMain
 
                             If TempProceed Then
                                 Dim TempNewLabel As LabelClass
-                                Dim TempRect As Rectangle
 
                                 TempNewLabel = TempCurrentLabelTemplate.Clone
                                 TempNewLabel.Key = TempKey
@@ -1102,9 +1093,8 @@ Public Class fMain
 
                                 ' Records the painted key so MouseMove in the same drag does not
                                 ' repaint this label or ask about it again.
-                                TempPreviousLabelTemplate = TempKey
+                                TempPreviousLabelKey = TempKey
 
-                                TempRect = TempCurrentPage.GetLabelRectangle(TempArea, e.Location)
                                 DrawLabel(TempKey)
 
                                 ' Mark the page as modified.
@@ -1166,7 +1156,7 @@ Public Class fMain
 
                                         ' Clearing the last painted key lets a following Paint
                                         ' drag repaint any cell, including the one painted last.
-                                        TempPreviousLabelTemplate = Nothing
+                                        TempPreviousLabelKey = Nothing
                                     Next
                                 Next
 
@@ -1216,7 +1206,7 @@ Public Class fMain
                             ' Skips the label painted last, so holding the button over one label
                             ' clones it only once. A modified label can still raise the prompt in
                             ' the middle of a drag.
-                            If Not TempKey = TempPreviousLabelTemplate Then
+                            If Not TempKey = TempPreviousLabelKey Then
                                 Dim TempProceed As Boolean = True
 
                                 If TempCurrentLabel.Modified Then
@@ -1236,7 +1226,7 @@ Public Class fMain
                                     TempCurrentPage.Labels.Remove(TempKey)
                                     TempCurrentPage.Labels.Add(TempNewLabel, TempKey)
 
-                                    TempPreviousLabelTemplate = TempKey
+                                    TempPreviousLabelKey = TempKey
                                     DrawLabel(TempKey)
 
                                     TempCurrentPage.Modified = True
