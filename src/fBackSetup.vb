@@ -9,10 +9,10 @@ Public Class fBackSetup
     Public TempCurrentFlowPicture As New PictureBox
 
     Private Sub ResetThumbBorders()
-        Dim T As PictureBox
+        Dim TempPic As PictureBox
         ' Every control in flowBackTemplates must be a PictureBox, since each is read as one.
-        For Each T In flowBackTemplates.Controls
-            T.BorderStyle = BorderStyle.None
+        For Each TempPic In flowBackTemplates.Controls
+            TempPic.BorderStyle = BorderStyle.None
         Next
     End Sub
 

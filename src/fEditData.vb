@@ -22,15 +22,15 @@ Public Class fEditData
     End Sub
 
     Private Sub fEditData_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Dim myList As String = ""
+        Dim myCharacters As String = ""
         Dim intCounter As Integer = 1
         ' Codes 1 to 255, space-separated; RTrim drops the final space, leaving 509 characters.
         Do
-            myList &= Chr(intCounter) & " "
+            myCharacters &= Chr(intCounter) & " "
             intCounter += 1
         Loop Until intCounter > 255
 
-        tCharacters.Text = RTrim(myList)
+        tCharacters.Text = RTrim(myCharacters)
         tCharacters.Select(0, 0)
         ' Focus needs a visible control, so show the form and pump messages until the box is
         ' visible.

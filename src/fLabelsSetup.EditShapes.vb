@@ -93,8 +93,8 @@ Partial Public Class fLabelsSetup
 
             'Disattach UPC Text from UPC
             If TempCutObject.Name = "UPC Text" Then
-                For Each Temp In TempCurrentLabel.Shapes
-                    If Temp.Name = "UPC" Then Temp.UPCTextObject = Nothing
+                For Each TempShape In TempCurrentLabel.Shapes
+                    If TempShape.Name = "UPC" Then TempShape.UPCTextObject = Nothing
                 Next
             End If
 
@@ -112,20 +112,6 @@ Partial Public Class fLabelsSetup
 
     Private Sub mstripCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mstripCopy.Click
         If Not IsNothing(TempSelectedObject) Then
-            Select Case TempSelectedObject.Name
-                Case "Circle"
-                    TempCutObject = New CircleClass
-                Case "Rectangle"
-                    TempCutObject = New RectangleClass
-                Case "Text"
-                    TempCutObject = New TextClass
-                Case "Input Text"
-                    TempCutObject = New InputTextClass
-                Case "UPC"
-                    TempCutObject = New UPCClass
-                Case "UPC Text"
-                    TempCutObject = New UPCTextClass
-            End Select
             TempCutObject = TempSelectedObject.Clone
         End If
     End Sub
@@ -168,20 +154,6 @@ Partial Public Class fLabelsSetup
     Private Sub mstripPasteHere_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mstripPasteHere.Click
         If Not IsNothing(TempCutObject) Then
             Dim TempPasteObject
-            Select Case TempCutObject.Name
-                Case "CircleClass"
-                    TempPasteObject = New CircleClass
-                Case "RectangleClass"
-                    TempPasteObject = New RectangleClass
-                Case "Text"
-                    TempPasteObject = New TextClass
-                Case "Input Text"
-                    TempPasteObject = New InputTextClass
-                Case "UPC"
-                    TempPasteObject = New UPCClass
-                Case "UPC Text"
-                    TempPasteObject = New UPCTextClass
-            End Select
             TempPasteObject = TempCutObject.Clone
             TempPasteObject.Position = New Point(TempCurrentPosX, TempCurrentPosY)
             TempCurrentLabel.Shapes.Add(TempPasteObject)
@@ -200,9 +172,9 @@ Partial Public Class fLabelsSetup
 
             'Disattach UPC Text from UPC
             If TempSelectedObject.Name = "UPC Text" Then
-                For Each Temp In TempCurrentLabel.Shapes
-                    If Temp.Name = "UPC" Then
-                        Temp.UPCTextObject = Nothing
+                For Each TempShape In TempCurrentLabel.Shapes
+                    If TempShape.Name = "UPC" Then
+                        TempShape.UPCTextObject = Nothing
                     End If
                 Next
             End If

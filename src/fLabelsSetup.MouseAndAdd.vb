@@ -150,12 +150,12 @@ Partial Public Class fLabelsSetup
             TempCurrentLabel.OriginalHeight = TempCurrentLabel.OriginalWidth * TempCurrentLabel.Ratio
             TempWorkLabels.Add(TempCurrentLabel)
             TempCurrentFlowPicture = New PictureBox
-            Dim TempFlowHeigh As Integer = picLabelTemplate.Width * TempCurrentLabel.Ratio
-            TempCurrentFlowPicture.Size = New Size(picLabelTemplate.Size.Width, TempFlowHeigh)
+            Dim TempFlowHeight As Integer = picLabelTemplate.Width * TempCurrentLabel.Ratio
+            TempCurrentFlowPicture.Size = New Size(picLabelTemplate.Size.Width, TempFlowHeight)
             TempCurrentFlowPicture.BorderStyle = picLabelTemplate.BorderStyle
             ' The Tag is the new label's index in TempWorkLabels.
             TempCurrentFlowPicture.Tag = Format(TempWorkLabels.Count - 1, "")
-            TempCurrentFlowPicture.Image = New Bitmap(picLabelTemplate.Width, TempFlowHeigh)
+            TempCurrentFlowPicture.Image = New Bitmap(picLabelTemplate.Width, TempFlowHeight)
             flowLabelTemplates.Controls.Add(TempCurrentFlowPicture)
             ' A control created at runtime is not covered by Handles, so the click handler is
             ' attached here.

@@ -3,9 +3,9 @@ Partial Public Class fLabelsSetup
 
     Private Sub tWidth_TextChanged(sender As Object, e As EventArgs) Handles tWidth.TextChanged
         Dim WidthInPixels As Integer
-        Dim WidthInInches As Single = Val(tWidth.Text) / 100
+        Dim WidthFraction As Single = Val(tWidth.Text) / 100
         '1/3/2012 to reset the max on the corner radius
-        WidthInPixels = WidthInInches * TempCurrentLabel.OriginalWidth
+        WidthInPixels = WidthFraction * TempCurrentLabel.OriginalWidth
 
         ' The width is held at three times the corner radius plus 2 or more. A radius of 10 keeps
         ' it at 32 pixels or wider.
@@ -31,9 +31,9 @@ Partial Public Class fLabelsSetup
 
     Private Sub tHeight_TextChanged(sender As Object, e As EventArgs) Handles tHeight.TextChanged
         Dim HeightInPixels As Integer
-        Dim HeightInInches As Single = Val(tHeight.Text) / 100
+        Dim HeightFraction As Single = Val(tHeight.Text) / 100
         '1/3/2012 to reset the max on the corner radius
-        HeightInPixels = HeightInInches * TempCurrentLabel.OriginalHeight
+        HeightInPixels = HeightFraction * TempCurrentLabel.OriginalHeight
         ' The same floor applies to the height: three times the radius plus 2.
         If HeightInPixels < (TempSelectedObject.Radius * 3) + 2 Then
             'Not going to work like this..frustrating
@@ -136,19 +136,13 @@ Partial Public Class fLabelsSetup
             ' Types are matched by the ending of their full name. The leading dot keeps
             ' ".TextClass" from also matching InputTextClass or UPCTextClass.
             If TempSelectedObject.GetType.ToString.EndsWith(".InputTextClass") Then
-                Dim MyFont As InputTextClass
-                MyFont = TempSelectedObject
-                lFontName.Text = MyFont.Font.Name
+                lFontName.Text = TempSelectedObject.Font.Name
             End If
             If TempSelectedObject.GetType.ToString.EndsWith(".TextClass") Then
-                Dim MyFont As TextClass
-                MyFont = TempSelectedObject
-                lFontName.Text = MyFont.Font.Name
+                lFontName.Text = TempSelectedObject.Font.Name
             End If
             If TempSelectedObject.GetType.ToString.EndsWith(".UPCTextClass") Then
-                Dim MyFont As UPCTextClass
-                MyFont = TempSelectedObject
-                lFontName.Text = MyFont.Font.Name
+                lFontName.Text = TempSelectedObject.Font.Name
             End If
             DrawCurrentLabel()
         End If

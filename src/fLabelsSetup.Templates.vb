@@ -41,11 +41,11 @@ Partial Public Class fLabelsSetup
         Next
     End Sub
     Private Sub ShowLabelTemplates(ByRef TempTemplates As List(Of LabelClass))
-        'add background templates
+        'add label templates
         Dim pic As PictureBox = Nothing
         flowLabelTemplates.Controls.Clear() 'clear the possible previous list
         Dim temp As LabelClass
-        Dim labelPicHeigth As Integer
+        Dim labelPicHeight As Integer
         Dim flowPic As PictureBox
         For Each temp In TempTemplates
             flowPic = New PictureBox
@@ -53,14 +53,14 @@ Partial Public Class fLabelsSetup
             If IsNothing(pic) Then pic = flowPic
             ' Thumbnail height follows the label's ratio at a fixed thumbnail width, e.g. width
             ' 120 and Ratio 0.5 give a 60 pixel high thumbnail.
-            labelPicHeigth = CInt(CSng(picLabelTemplate.Width * temp.Ratio)) 'keep ratio of largest side
-            flowPic.Size = New System.Drawing.Size(picLabelTemplate.Size.Width, labelPicHeigth)
+            labelPicHeight = picLabelTemplate.Width * temp.Ratio 'keep ratio of largest side
+            flowPic.Size = New System.Drawing.Size(picLabelTemplate.Size.Width, labelPicHeight)
             flowPic.BorderStyle = picLabelTemplate.BorderStyle
             ' The tag is the thumbnail's position, taken before it is added, so the first gets
             ' "0"; clicks use it to index TempWorkLabels, so both lists must stay in the same
             ' order.
             flowPic.Tag = Format(flowLabelTemplates.Controls.Count, "") 'tag is counter number
-            flowPic.Image = New Bitmap(picLabelTemplate.Width, labelPicHeigth)
+            flowPic.Image = New Bitmap(picLabelTemplate.Width, labelPicHeight)
             ' The thumbnail is drawn from the current label into the current picture, so both are
             ' pointed at this template before drawing; the editor resets them after the loop.
             TempCurrentLabel = temp
@@ -78,7 +78,7 @@ Partial Public Class fLabelsSetup
             TempCurrentLabel = TempWorkLabels.Item(0)
             TempCurrentFlowPicture = pic
             ' The editor picture takes its height from the label's ratio, as a thumbnail click does.
-            picLabel.Height = CInt(CSng(picLabel.Width * TempCurrentLabel.Ratio))
+            picLabel.Height = picLabel.Width * TempCurrentLabel.Ratio
             SplitContainer2.Panel2.Enabled = True
             picLabel.Visible = True
             flowBackTemplates.Enabled = True
@@ -235,12 +235,11 @@ Partial Public Class fLabelsSetup
 
     Private Sub picLabelTemplate_Click(sender As Object, e As EventArgs) Handles picLabelTemplate.Click
         Loading = True
-        Dim i As Integer = Val(sender.Tag)
         TempCurrentFlowPicture = CType(sender, PictureBox)
         ' The tag is the position string set when the thumbnails were built.
         TempCurrentLabel = TempWorkLabels(sender.tag)
         ' The editor picture keeps its width and takes its height from the label's ratio.
-        picLabel.Height = CInt(CSng(picLabel.Width * TempCurrentLabel.Ratio)) 'keep ratio of largest side
+        picLabel.Height = picLabel.Width * TempCurrentLabel.Ratio 'keep ratio of largest side
         TempAllowSelection = True
         flowProperties.Visible = False
         DrawCurrentLabel()
