@@ -155,7 +155,8 @@ Partial Public Class fLabelsSetup
         If Not IsNothing(TempCutObject) Then
             Dim TempPasteObject
             TempPasteObject = TempCutObject.Clone
-            TempPasteObject.Position = New Point(TempCurrentPosX, TempCurrentPosY)
+            ' The click is in the zoomed picture's pixels; shapes keep their position in label units.
+            TempPasteObject.Position = New Point(TempCurrentPosX * TempCurrentLabel.OriginalWidth / picLabel.Width, TempCurrentPosY * TempCurrentLabel.OriginalHeight / picLabel.Height)
             TempCurrentLabel.Shapes.Add(TempPasteObject)
 
             If TempPasteObject.Name = "Input Text" Then

@@ -242,6 +242,12 @@ Public Class LabelsSetupTests
 
         TempSetup.comboZoom.Text = "2"
         Assert.Equal(New Size(800, 440), TempSetup.picLabel.Size)
+        ' At zoom 2 the copy still lands under the click, in label units.
+        TempSetup.listShapes.SelectedIndex = 0
+        TempSetup.mstripCopy.PerformClick()
+        Mouse(TempSetup, "MouseDown", MouseButtons.Right, 300, 200)
+        TempSetup.mstripPasteHere.PerformClick()
+        Assert.Equal(New Point(150, 100), TempLabel.Shapes(4).Position)
         TempSetup.Close()
     End Sub
 
